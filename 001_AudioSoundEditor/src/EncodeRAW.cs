@@ -1,0 +1,89 @@
+using System;
+
+namespace AudioSoundEditor
+{
+    /// <summary>
+    /// Holds the RAW encode mode and byte order, and queries the engine for the RAW modes it
+    /// offers.
+    /// </summary>
+    public class EncodeRAW
+    {
+        private AudioSoundEditor m_editor;
+        internal enumRAWEncodeModes m_nEncodeMode;
+        internal bool m_bUseBigEndian;
+
+        public EncodeRAW()
+        {
+            m_nEncodeMode = enumRAWEncodeModes.RAW_ENCODE_PCM_S16;
+            // Byte order is little endian unless UseBigEndian is set to true.
+            m_bUseBigEndian = false;
+        }
+        // Initialize the class.
+        internal void Init(AudioSoundEditor sender)
+        {
+            // Must run before the query methods, which use the editor.
+            m_editor = sender;
+        }
+
+        //  Speficies the encoding mode to use when saving as RAW file.
+        public enumRAWEncodeModes EncodeMode
+        {
+            get
+            {
+                return m_nEncodeMode;
+            }
+            set
+            {
+                m_nEncodeMode = value;
+            }
+        }
+
+        //  Speficies whether to use big or little endian byte order when writing a RAW file.
+        public bool UseBigEndian
+        {
+            get
+            {
+                return m_bUseBigEndian;
+            }
+            set
+            {
+                m_bUseBigEndian = value;
+            }
+        }
+        //  Returns the count of RAW encoding modes available for your OS.
+        public short GetEncodeModesCount()
+        {
+            short nCount = m_editor.DJ.GetEncodeModesCount((short)enumSaveFormats.SAVE_RAW);
+            // A positive value is the count; zero or below is an error code, stored and returned
+            // as is.
+            if (nCount > 0)
+            {
+                m_editor.m_errorLast = enumErrorCodes.ERR_NOERROR;
+                return nCount;
+            }
+            else
+            {
+                m_editor.m_errorLast = (enumErrorCodes)nCount;
+                return (short)m_editor.m_errorLast;
+            }
+        }
+
+        //  Returns the string description of the RAW encoding mode at nEncodeModeIndex.
+        public string GetEncodeModeDesc(short nEncodeModeIndex)
+        {
+            // Fixed 1024 character buffer, and the same size is passed to the engine.
+            char[] lpszDesc = new char[1024];
+            int nError = m_editor.DJ.GetEncodeModeDescDotNet((short)enumSaveFormats.SAVE_RAW, nEncodeModeIndex, lpszDesc, 1024);
+            if (nError == 0)
+            {
+                m_editor.m_errorLast = enumErrorCodes.ERR_NOERROR;
+                string strName = new string(lpszDesc);
+                return strName.Trim();
+            }
+            else
+                m_editor.m_errorLast = (enumErrorCodes)nError;
+            // Empty on failure; the error code is in the editor's last error.
+            return "";
+        }
+    }
+}

@@ -1,0 +1,56 @@
+Partial Class Main
+    Inherits DevExpress.XtraBars.Ribbon.RibbonForm
+
+    Friend WithEvents RibbonControl_Main As DevExpress.XtraBars.Ribbon.RibbonControl
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents XtraTabbedMdiManager1 As DevExpress.XtraTabbedMdi.XtraTabbedMdiManager
+    Friend WithEvents RibbonStatusBar1 As DevExpress.XtraBars.Ribbon.RibbonStatusBar
+    Friend WithEvents DockPanel_Readout As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel6_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents Panel_Properties As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel2_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents Panel_PostLaunch As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel5_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents Panel_Solutions As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel3_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents panel_Project As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents SolutionTree As System.Windows.Forms.TreeView
+    Friend WithEvents SolutionFileWatcher As System.IO.FileSystemWatcher
+    Friend WithEvents RibbonGroup_Apps As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents BarSubItem1 As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents tidybar_Save As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents tidybar_SaveAll As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RepositoryItemFontEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemFontEdit
+    Friend WithEvents RepositoryItemPictureEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemPictureEdit
+    Friend WithEvents RepositoryItemPopupContainerEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemPopupContainerEdit
+    Friend WithEvents RepositoryItemMemoEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemMemoEdit
+    Friend WithEvents RepositoryItemCalcEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemCalcEdit
+    Friend WithEvents RepositoryItemColorEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemColorEdit
+    Friend WithEvents AppMenu As DevExpress.XtraBars.Ribbon.ApplicationMenu
+    Friend WithEvents appmenu_SaveAllAndExit As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents appmenu_NewProject As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RichEditBarController1 As DevExpress.XtraRichEdit.UI.RichEditBarController
+    Friend WithEvents Readout As System.Windows.Forms.TextBox
+    Friend WithEvents rbLaunchCoCoPak As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents BarButtonItem21 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents EmulatorPanel As System.Windows.Forms.Panel
+    Friend WithEvents PostBuildProps As System.Windows.Forms.PropertyGrid
+    Friend WithEvents tidybar_Go As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents fileprop As System.Windows.Forms.PropertyGrid
+    Friend WithEvents RibbonPageGroup1 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents RibbonPageGroup3 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents appmenu_CloseProject As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents popupmenu_NavBar As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents RibbonPageGroup8 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents DefaultLookAndFeel1 As DevExpress.LookAndFeel.DefaultLookAndFeel
+    Friend WithEvents RibbonGallery_Skins As DevExpress.XtraBars.RibbonGalleryBarItem
+    Friend WithEvents RibbonGroup_Skins As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents bmi_Sprites As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RibbonPage2 As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents RepositoryItemSpinEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemSpinEdit
+    Friend WithEvents RepositoryItemImageEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemImageEdit
+    Friend WithEvents RepositoryItemLookUpEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit
+    Friend WithEvents RibbonGroup_Find As DevExpress.XtraBars.BarMdiChildrenListItem
+    Friend WithEvents bmi_SetupToolbox As DevExpress.XtraBars.BarButtonItem
+End Class
