@@ -267,7 +267,7 @@ namespace AudioSoundEditor
 
 					WaveAnalyzerMouseActionEventArgs sMouseActionDesc = new WaveAnalyzerMouseActionEventArgs();
 					sMouseActionDesc.nAction = (enumMouseActions) sMouseActionMms.nAction;
-					sMouseActionDesc.nFlags = (int) sMouseActionMms.nFlags;
+					sMouseActionDesc.nFlags = (uint) sMouseActionMms.nFlags;
 					sMouseActionDesc.nPressPosInPix = (int) sMouseActionMms.nPressPosInPix;
 					sMouseActionDesc.nPressPosInMs = sMouseActionMms.nPressPosInMs;
 					if(WaveAnalyzerMouseAction != null)
@@ -277,7 +277,7 @@ namespace AudioSoundEditor
 					// it is raised after WaveAnalyzerMouseAction.
 					WaveAnalyzerMouseNotificationEventArgs sMouseActionNotification = new WaveAnalyzerMouseNotificationEventArgs();
 					sMouseActionNotification.nAction = (enumMouseActions) sMouseActionMms.nAction;
-					sMouseActionNotification.nFlags = (int) sMouseActionMms.nFlags;
+					sMouseActionNotification.nFlags = (uint) sMouseActionMms.nFlags;
 					sMouseActionNotification.xPos = sMouseActionMms.xPos;
 					sMouseActionNotification.yPos = sMouseActionMms.yPos;
 					sMouseActionNotification.nPressPosInPix = (int) sMouseActionMms.nPressPosInPix;
@@ -637,7 +637,7 @@ namespace AudioSoundEditor
 					WaveScrollerMouseNotificationEventArgs sEvtWaveScrollerMouseNotification = new WaveScrollerMouseNotificationEventArgs();
 					sEvtWaveScrollerMouseNotification.hWndWaveformScroller = hWndWaveformScroller;
 					sEvtWaveScrollerMouseNotification.nAction = (enumMouseActions) sMouseActionScroller.nAction;
-					sEvtWaveScrollerMouseNotification.nFlags = (int) sMouseActionScroller.nFlags;
+					sEvtWaveScrollerMouseNotification.nFlags = (uint) sMouseActionScroller.nFlags;
 					sEvtWaveScrollerMouseNotification.xPos = sMouseActionScroller.xPos;
 					sEvtWaveScrollerMouseNotification.yPos = sMouseActionScroller.yPos;
 					sEvtWaveScrollerMouseNotification.nPressPosInPix = (int) sMouseActionScroller.nPressPosInPix;
@@ -947,7 +947,7 @@ namespace AudioSoundEditor
 					// they are raised through TracksBoardMouseNotification.
 					WaveAnalyzerMouseNotificationEventArgs sMouseActionTrackNotification = new WaveAnalyzerMouseNotificationEventArgs();
 					sMouseActionTrackNotification.nAction = (enumMouseActions) sMouseActionMmsTracks.nAction;
-					sMouseActionTrackNotification.nFlags = (int) sMouseActionMmsTracks.nFlags;
+					sMouseActionTrackNotification.nFlags = (uint) sMouseActionMmsTracks.nFlags;
 					sMouseActionTrackNotification.xPos = sMouseActionMmsTracks.xPos;
 					sMouseActionTrackNotification.yPos = sMouseActionMmsTracks.yPos;
 					sMouseActionTrackNotification.nPressPosInPix = (int) sMouseActionMmsTracks.nPressPosInPix;
