@@ -356,7 +356,7 @@ Public Class Control_ImageEditor
             ' Only entries 0 to 14 come from the quantizer. Slot 15 is always overwritten with
             ' white below, so the palette always contains white.
             For loop1 As Integer = 0 To 14
-                Dim entryColor = CType(qbm.Palette.Entries.GetValue(loop1 * 1), Drawing.Color)
+                Dim entryColor = CType(qbm.Palette.Entries.GetValue(loop1 * 1), System.Drawing.Color)
                 ' Keep only the top two bits of each channel and scale them back up, so every
                 ' channel lands on 0, 85, 170 or 255. For example, R = 200 gives 200 >> 6 = 3, and
                 ' 3 * 85 = 255. R = 100 gives 1, which becomes 85.
