@@ -15,12 +15,6 @@ namespace AudioSoundEditor
         internal void Init(AudioSoundEditor sender) { m_editor = sender; }
     }
 
-    public class WaveformScroller
-    {
-        private AudioSoundEditor m_editor;
-        internal void Init(AudioSoundEditor sender) { m_editor = sender; }
-    }
-
     public class SoundComposerMan
     {
         private AudioSoundEditor m_editor;
