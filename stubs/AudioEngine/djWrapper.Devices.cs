@@ -1,5 +1,5 @@
-// Stands in for the native audio engine's codecs, output devices, conversion, sound generator, FTP,
-// downloader and VST parts.
+// Stands in for the native audio engine's codecs (WMA, ACM and the encoders: not available here), WASAPI,
+// speech, video extraction, FTP upload, downloader and VST parts: plain "not available" answers.
 using System;
 using AudioSoundEditor;
 
@@ -41,13 +41,7 @@ namespace JalteBex
         public bool IsWmaAvailable() => false;
         public void SetCodecACM(short nPlayerId, short nCodecIndex, short nCodecFormatIndex) { }
         public short SetCodecFormatWavData(short nPlayerId, byte[] pWavData, int sizeWavData) => NA;
-        // output devices / WASAPI / volume
-        public short ChangeOutputDevice(short nPlayerId, short nOutputIndex) => NA;
-        public short EnableOutputDevice(short nOutputIndex, bool bEnable) => NA;
-        public short GetDirectSoundVersion(short nPlayerId) => NA;
-        public uint GetOutputDescDotNet(short nOutputIndex, char[] pDevice, int arg2) => unchecked((uint)NA);
-        public short GetOutputDevice(short nPlayerId) => NA;
-        public int GetOutputsCount() => NA;
+        // WASAPI / volume
         public float GetPlayerVolume(short nPlayerId, short nScaleType) => 0;
         public short SetPlayerVolume(short nPlayerId, float fValue, short nScaleType) => NA;
         public short WasapiDeviceIsFormatSupported(short nDeviceIndex, int arg1, int nFrequency, short nChannels, int arg4) => NA;
@@ -63,27 +57,9 @@ namespace JalteBex
         public int WasapiGetDeviceChannelsCount(short nDeviceIndex, int arg1) => NA;
         public int WasapiGetDeviceDescDotNet(short nDeviceIndex, int arg1, char[] lpDescOut, int arg3) => NA;
         public int WasapiGetDevicesCount(int arg0) => NA;
-        // conversion (single + batch automation)
-        public short EditorCancelConvertToFile(short nEditor) => NA;
-        public short EditorConvertAutomationAddFile(short nEditor, string strSourcePathname) => NA;
-        public short EditorConvertAutomationAddFolder(short nEditor, string strSourcePath, bool bLookInSubFolders) => NA;
-        public int EditorConvertAutomationGetFile(short nEditor, int nIndex, char[] pPath, int arg3) => NA;
-        public int EditorConvertAutomationGetFilesCount(short nEditor) => NA;
-        public short EditorConvertAutomationResetFiles(short nEditor) => NA;
-        public short EditorConvertEnableEffects(short nEditor, bool bApplyNormalization, float fTargetLevelPerc, bool bApplyDCOffsetRemoval) => NA;
-        public short EditorConvertFileOptionsSet(short nEditor, string strFilenamePrefix, string strCustomExtension, string strDestFolder, bool bKeepTagInfo) => NA;
-        public short EditorConvertFileResamplingSet(short nEditor, int nFrequency, int nChannels, int nBitsPerSample) => NA;
-        public short EditorRequestConvertToFile(short nEditor, string strSourcePathname, bool arg2, short arg3, bool arg4, int arg5, int arg6, int arg7, int arg8) => NA;
-        // sound generator
-        public short SoundGeneratorEditorCompositeToneAddNewTone(short nEditor, short nWaveType, float fFrequency, float fAmplitude, int nDurationMs, int nOffsetMs, short nChannel) => NA;
-        public short SoundGeneratorEditorCompositeToneGenerate(short nEditor, int nFadeInMs, int nFadeOutMs) => NA;
-        public short SoundGeneratorEditorCompositeTonePrepare(short nEditor, int nSampleRate, short nChannels) => NA;
-        public short SoundGeneratorEditorCreateDtmfString(short nEditor, string strDtmf, int nSampleRate, short nChannels, int nToneDurationMs, int nSilenceDurationMs, int nFadeInMs, int nFadeOutMs, float fAmplitude) => NA;
-        public short SoundGeneratorEditorCreateNoise(short nEditor, short nNoiseType, int nSampleRate, short nChannels, float fReserved, float fAmplitude, int nDurationMs, int nFadeInMs, int nFadeOutMs) => NA;
-        public short SoundGeneratorEditorCreateSlidingTone(short nEditor, short nWaveType, int nSampleRate, short nChannels, float fFrequencyStart, float fFrequencyEnd, float fAmplitudeStart, float fAmplitudeEnd, bool bLogInterpolation, int nDurationMs, int nFadeInMs, int nFadeOutMs) => NA;
+        // sound generator: speech
         public short SoundGeneratorEditorCreateSpeechFromFile(short nEditor, int nSampleRate, short nChannels, string strPathname, int nVoice, float fAmplitude, bool bRemoveFinalSilence) => NA;
         public short SoundGeneratorEditorCreateSpeechFromString(short nEditor, int nSampleRate, short nChannels, string strTextToSpeech, int nVoice, float fAmplitude, bool bRemoveFinalSilence) => NA;
-        public short SoundGeneratorEditorCreateTone(short nEditor, short nWaveType, int nSampleRate, short nChannels, float fFrequency, float fAmplitude, int nDurationMs, int nFadeInMs, int nFadeOutMs) => NA;
         // video extraction
         public short ExtractAudioFromVideoFileParamW(short nPlayerId, int nFrequency, int nChannels, int arg3, string strOutputPath, string strInputPath) => NA;
         public short VideoAudioTrackExtractAbort(short nPlayerId) => NA;
