@@ -63,7 +63,7 @@ Partial Public Class Main
     ''' </summary>
     Private Sub SaveToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles tidybar_Save.ItemClick
         Try
-            Dim ed As SubClass_Editor = GetActiveEditor()
+            Dim ed As SubClass_MyBase = GetActiveEditor()
             ed.Save()
         Catch ex As Exception
 
@@ -74,56 +74,56 @@ Partial Public Class Main
 #Region "Edit Menu"
     Private Sub _Find(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem5.ItemClick
         Try
-            Dim ed As SubClass_Editor = GetActiveEditor()
+            Dim ed As SubClass_MyBase = GetActiveEditor()
             ed.Find()
         Catch ex As Exception
         End Try
     End Sub
     Private Sub SelectAllToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem2.ItemClick
         Try
-            Dim ed As SubClass_Editor = GetActiveEditor()
+            Dim ed As SubClass_MyBase = GetActiveEditor()
             ed.SelectAll()
         Catch ex As Exception
         End Try
     End Sub
     Private Sub CutToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem7.ItemClick
         Try
-            Dim ed As SubClass_Editor = GetActiveEditor()
+            Dim ed As SubClass_MyBase = GetActiveEditor()
             ed.CutSelection()
         Catch ex As Exception
         End Try
     End Sub
     Private Sub CopyToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem6.ItemClick
         Try
-            Dim ed As SubClass_Editor = GetActiveEditor()
+            Dim ed As SubClass_MyBase = GetActiveEditor()
             ed.CopySelection()
         Catch ex As Exception
         End Try
     End Sub
     Private Sub PasteToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem3.ItemClick
         Try
-            Dim ed As SubClass_Editor = GetActiveEditor()
+            Dim ed As SubClass_MyBase = GetActiveEditor()
             ed.PasteSelection()
         Catch ex As Exception
         End Try
     End Sub
     Private Sub DeleteToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem8.ItemClick
         Try
-            Dim ed As SubClass_Editor = GetActiveEditor()
+            Dim ed As SubClass_MyBase = GetActiveEditor()
             ed.DeleteSelection()
         Catch ex As Exception
         End Try
     End Sub
     Private Sub UndoToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem9.ItemClick
         Try
-            Dim ed As SubClass_Editor = GetActiveEditor()
+            Dim ed As SubClass_MyBase = GetActiveEditor()
             ed.Undo()
         Catch ex As Exception
         End Try
     End Sub
     Private Sub RedoToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem10.ItemClick
         Try
-            Dim ed As SubClass_Editor = GetActiveEditor()
+            Dim ed As SubClass_MyBase = GetActiveEditor()
             ed.Redo()
         Catch ex As Exception
         End Try
