@@ -10,7 +10,7 @@ for dll in 001_AudioSoundEditor/tests/bin/Release/net48/AudioSoundEditor.Tests.d
            002_Phoenix/tests/bin/Release/net48/Phoenix.Tests.dll; do
   [ -f "$dll" ] || continue
   xml="$(mktemp)"
-  xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none -xml "$xml" || status=1
+  XDG_CONFIG_HOME="$(mktemp -d)" xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none -xml "$xml" || status=1
   p=$(grep -o 'passed="[0-9]*"' "$xml" | head -1 | tr -dc 0-9); f=$(grep -o 'failed="[0-9]*"' "$xml" | head -1 | tr -dc 0-9)
   passed=$((passed + ${p:-0})); failed=$((failed + ${f:-0})); rm -f "$xml"
 done
