@@ -84,9 +84,13 @@ namespace Atalasoft.Imaging.Codec
         public override void Save(Stream s, AtalaImage image, object progress) => Gdi(s, image, ImageFormat.Png);
     }
 
+    // Written from a 32-bit copy: libgdiplus writes no indexed TIFF.
     public class TiffEncoder : ImageEncoder
     {
-        public override void Save(Stream s, AtalaImage image, object progress) => Gdi(s, image, ImageFormat.Tiff);
+        public override void Save(Stream s, AtalaImage image, object progress)
+        {
+            using (var b = Pixels.FromArgb(Pixels.Argb(image.Bitmap), image.Width, image.Height)) b.Save(s, ImageFormat.Tiff);
+        }
     }
 
     // An image of up to 256 colours is written with exactly its colours; System.Drawing picks a palette for others.

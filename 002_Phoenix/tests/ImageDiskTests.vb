@@ -1,0 +1,127 @@
+Imports System.Reflection
+Imports Atalasoft.Imaging.WinControls
+
+''' <summary>
+''' The image editor and the virtual disk editor as the program makes them (SuperClass_ImageEditor,
+''' SuperClass_VirtualDisk), driven through their ribbon items and controls.
+''' </summary>
+Public Class ImageDiskTests
+    Implements IDisposable
+
+    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+
+    Public Sub New()
+        Directory.CreateDirectory(dir)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(dir, True)
+    End Sub
+
+    ' What a click on the ribbon item does.
+    Private Shared Sub Click(ByVal item As DevExpress.XtraBars.BarItem)
+        item.GetType().GetMethod("PerformClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(item, New Object() {Nothing})
+    End Sub
+
+    Private Function Picture(ByVal w As Integer, ByVal h As Integer) As String
+        Dim file As String = Path.Combine(dir, "pic.png")
+        Using b As New Bitmap(w, h), g = Graphics.FromImage(b)
+            Using br As New Drawing2D.LinearGradientBrush(New Rectangle(0, 0, w, h), Color.Navy, Color.Orange, 30.0F)
+                g.FillRectangle(br, 0, 0, w, h)
+            End Using
+            g.FillRectangle(Brushes.Red, 0, 0, 10, 5)
+            b.Save(file, Imaging.ImageFormat.Png)
+        End Using
+        Return file
+    End Function
+
+    Private Shared Function Pixels(ByVal b As Bitmap) As Integer()
+        Return (From y In Enumerable.Range(0, b.Height) From x In Enumerable.Range(0, b.Width) Select b.GetPixel(x, y).ToArgb).ToArray
+    End Function
+
+    <Fact>
+    Public Sub PictureRotatedCroppedDitheredSavesAsCoCoBitmapAndReadsBack()
+        Dim ed As New SuperClass_ImageEditor(New Class_FileSpecs With {.ClassName = "Image"})
+        Dim c As Control_ImageEditor = ed.editor
+        Assert.True(ed.Load(Picture(400, 300)))
+        Click(c.bbRotateLeft)
+        Assert.Equal(New Size(300, 400), New Size(c.Viewer.Image.Width, c.Viewer.Image.Height))
+        Assert.Equal(Color.Red.ToArgb, c.Viewer.Image.ToBitmap.GetPixel(0, 399).ToArgb)
+        ed.Undo()
+        Assert.Equal(400, c.Viewer.Image.Width)
+        ed.Redo()
+        Assert.Equal(300, c.Viewer.Image.Width)
+        ed.Undo()
+
+        c.biScreenSize.EditValue = New Size(320, 200)
+        Click(c.bbCrop)
+        Assert.Equal(New Rectangle(0, 0, 320, 200), c.RectangleRubberband1.Bounds)
+        c.rectangleRubberband1_Changed(Nothing, New RubberbandEventArgs(New Rectangle(40, 60, 320, 200)))
+        Assert.Equal(New Size(320, 200), New Size(c.Viewer.Image.Width, c.Viewer.Image.Height))
+
+        c.biFilterNames.ItemIndex = 1
+        c.biPaletteNames.ItemIndex = 1
+        Click(c.bbApplyColorReduction)
+        Dim dithered = Pixels(c.Viewer.Image.ToBitmap)
+        Dim ideal = c.gfx.IdealPalette16.Select(Function(k) k.ToArgb).ToArray
+        Assert.All(dithered, Sub(p) Assert.Contains(p, ideal))
+        Assert.True(dithered.Distinct.Count > 4)
+        Assert.True(ed.DocChanged)
+
+        For Each ext In {".cbm", ".png"}
+            ed.DocPath = Path.Combine(dir, "out" & ext)
+            Assert.True(ed.Save())
+            Dim again As New SuperClass_ImageEditor(New Class_FileSpecs With {.ClassName = "Image"})
+            Assert.True(again.Load(ed.DocPath))
+            Assert.Equal(dithered, Pixels(again.editor.Viewer.Image.ToBitmap))
+        Next
+    End Sub
+
+    <Theory>
+    <InlineData("CoCo PMODE 4", 256, 192)>
+    <InlineData("CoCo 3 HSCREEN 2", 320, 192)>
+    <InlineData("Cyclone CoCo", 320, 240)>
+    Public Sub ResizeGivesTheChosenScreenSize(ByVal screen As String, ByVal w As Integer, ByVal h As Integer)
+        Dim ed As New SuperClass_ImageEditor(New Class_FileSpecs With {.ClassName = "Image"})
+        Dim c As Control_ImageEditor = ed.editor
+        Assert.Equal(New Size(800, 600), c.biScreenSize.EditValue)
+        Assert.True(ed.Load(Picture(100, 80)))
+        c.biScreenSize.EditValue = c.ScreenSizeLookupEdit.GetKeyValueByDisplayText(screen)
+        Click(c.bbResize)
+        Assert.Equal(New Size(w, h), New Size(c.Viewer.Image.Width, c.Viewer.Image.Height))
+    End Sub
+
+    <Fact>
+    Public Sub DiskSaveCreatesTheImageWithImgtoolAndKeepsItsSpecs()
+        Dim docPath As String = Path.Combine(Globals.ProjectsFolder, "my disk.dsk")
+        File.Delete(docPath)
+        Dim ed As New SuperClass_VirtualDisk(New Class_FileSpecs With {.ClassName = "Disk"})
+        ed.Load(docPath)
+        ed.editor.numericalTracks.Value = 40
+        ed.editor.numericalHeads.Value = 2
+        Assert.True(ed.Save())
+        Assert.Contains("imgtool.exe create coco_jvc_rsdos """ & docPath & """ --tracks=40 --heads=2 --sectors=18", Phoenix.My.MyProject.Forms.Main.Readout.Text)
+        Assert.Equal(40 * 2 * 18 * 256 + 2, New FileInfo(docPath).Length)
+
+        Dim reopened As New SuperClass_VirtualDisk(New Class_FileSpecs With {.ClassName = "Disk"})
+        reopened.Load(docPath)
+        Assert.Equal(40D, reopened.editor.numericalTracks.Value)
+        Assert.Equal(2D, reopened.editor.numericalHeads.Value)
+        Assert.Equal("360K", reopened.editor.diskkbytes.Text)
+        File.Delete(docPath)
+        File.Delete(docPath & ".designer")
+    End Sub
+
+    <Theory>
+    <InlineData(35, 1, 18, "157.5K", "0.15M")>
+    <InlineData(80, 2, 36, "1440K", "1.41M")>
+    <InlineData(35, 1, 1, "8.75K", "0.01M")>
+    Public Sub SizeLabelCounts256ByteSectors(ByVal tracks As Integer, ByVal heads As Integer, ByVal sectors As Integer, ByVal k As String, ByVal m As String)
+        Dim ed As New SuperClass_VirtualDisk(New Class_FileSpecs With {.ClassName = "Disk"})
+        ed.editor.numericalTracks.Value = tracks
+        ed.editor.numericalHeads.Value = heads
+        ed.editor.numericalSectors.Value = sectors
+        Assert.Equal(k, ed.editor.diskkbytes.Text)
+        Assert.Equal(m, ed.editor.diskmbytes.Text)
+    End Sub
+End Class
