@@ -88,12 +88,13 @@ namespace DevExpress.XtraBars
         internal void Decorate(ToolStripItem t, BarItemLink link)
         {
             bool large = LargeGlyph != null || RibbonStyle == RibbonItemStyles.Large;
-            t.Text = Caption;
+            // An item with no caption shows its tooltip's title, since its art may be a blank placeholder.
+            t.Text = string.IsNullOrEmpty(Caption) ? ToolTipText?.Split('\n')[0] : Caption;
             t.Image = large ? LargeGlyph ?? Glyph : Glyph ?? LargeGlyph;
             t.ImageScaling = large ? ToolStripItemImageScaling.None : ToolStripItemImageScaling.SizeToFit;
             t.TextImageRelation = large ? TextImageRelation.ImageAboveText : TextImageRelation.ImageBeforeText;
             t.DisplayStyle = t.Image == null ? ToolStripItemDisplayStyle.Text
-                : string.IsNullOrEmpty(Caption) ? ToolStripItemDisplayStyle.Image : ToolStripItemDisplayStyle.ImageAndText;
+                : string.IsNullOrEmpty(t.Text) ? ToolStripItemDisplayStyle.Image : ToolStripItemDisplayStyle.ImageAndText;
             t.Enabled = Enabled;
             t.AutoToolTip = false;
             t.ToolTipText = ToolTipText;

@@ -132,7 +132,7 @@ namespace DevExpress.XtraBars.Ribbon
         internal const int GroupHeight = 72;
         const int CaptionHeight = 18;
 
-        readonly ToolStrip header = new ToolStrip { GripStyle = ToolStripGripStyle.Hidden, Dock = DockStyle.Top, CanOverflow = false };
+        readonly ToolStrip header = new ToolStrip { GripStyle = ToolStripGripStyle.Hidden, Dock = DockStyle.Top, CanOverflow = false, LayoutStyle = ToolStripLayoutStyle.Flow };
         readonly FlowLayoutPanel body = new FlowLayoutPanel { Dock = DockStyle.Fill, WrapContents = false, AutoScroll = true };
         RibbonPage selectedPage;
         bool minimized, pending;
@@ -231,7 +231,7 @@ namespace DevExpress.XtraBars.Ribbon
             {
                 var app = new ToolStripButton(ApplicationButtonText ?? "Menu", ApplicationIcon)
                 {
-                    DisplayStyle = ApplicationIcon != null ? ToolStripItemDisplayStyle.Image : ToolStripItemDisplayStyle.Text,
+                    DisplayStyle = ToolStripItemDisplayStyle.ImageAndText,
                     AutoToolTip = false,
                     ToolTipText = ApplicationButtonSuperTip?.ToString()
                 };
@@ -245,7 +245,6 @@ namespace DevExpress.XtraBars.Ribbon
                 {
                     t.Image = link.Item.Glyph ?? link.Item.LargeGlyph;
                     t.ImageScaling = ToolStripItemImageScaling.SizeToFit;
-                    if (t.Image != null) t.DisplayStyle = ToolStripItemDisplayStyle.Image;
                 }
                 header.Items.Add(t);
             }
@@ -266,7 +265,7 @@ namespace DevExpress.XtraBars.Ribbon
             body.Visible = !minimized;
             int width = 0;
             foreach (Control c in body.Controls) width += c.Width + c.Margin.Horizontal;
-            Height = header.PreferredSize.Height + (minimized ? 0 : GroupHeight + CaptionHeight + 8)
+            Height = header.GetPreferredSize(new Size(ClientSize.Width, 0)).Height + (minimized ? 0 : GroupHeight + CaptionHeight + 8)
                 + (!minimized && width > ClientSize.Width ? SystemInformation.HorizontalScrollBarHeight : 0);
             ResumeLayout(true);
         }
