@@ -75,8 +75,6 @@ Public Class Dialog_Tools
     Private Sub _ok(ByVal sender As Object, ByVal e As EventArgs) Handles OkButton.Click
         ApplyTools()
         DialogResult = DialogResult.OK
-        ' Show opens this dialog modeless, where DialogResult does not close it.
-        Close()
     End Sub
 
     Private Sub _cancel(ByVal sender As Object, ByVal e As EventArgs) Handles CancelToolsButton.Click

@@ -166,10 +166,9 @@ Partial Public Class Main
         If item IsNot Nothing Then
             tname = item.builder
         End If
-        ' Show is modeless, so ToolGalleryLoad runs straight away, before the user has changed
-        ' anything in the dialog.
+        ' ShowDialog returns when the dialog closes, so ToolGalleryLoad shows the edited tools.
         Dialog_Tools.InitialTool = tname
-        Dialog_Tools.Show()
+        Dialog_Tools.ShowDialog()
         ToolGalleryLoad()
     End Sub
 

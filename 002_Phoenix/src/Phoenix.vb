@@ -6,7 +6,7 @@ Partial Public Class Main
 
 #Region "Tool Gallery Events"
 
-    Private Sub _toolbox_itemclicked(sender As Object, e As MouseEventArgs)
+    Private Sub _toolbox_itemclicked(sender As Object, e As MouseEventArgs) Handles GalleryControl_Toolbox.MouseUp
         Select Case e.Button
             Case MouseButtons.Right
                 Dim item As GalleryItem
@@ -25,7 +25,7 @@ Partial Public Class Main
         End Select
     End Sub
 
-    Private Sub GalleryControlGallery1_ItemClick(sender As Object, e As GalleryItemClickEventArgs)
+    Private Sub GalleryControlGallery1_ItemClick(sender As Object, e As GalleryItemClickEventArgs) Handles GalleryControl_Toolbox.Gallery.ItemClick
         Beep()
         Try
             Dim item As GalleryItem = e.Item
@@ -40,7 +40,7 @@ Partial Public Class Main
 
 #Region "Drag and Drop"
 
-    Private Sub GalleryControl_Toolbox_GiveFeedback(sender As Object, e As GiveFeedbackEventArgs)
+    Private Sub GalleryControl_Toolbox_GiveFeedback(sender As Object, e As GiveFeedbackEventArgs) Handles GalleryControl_Toolbox.GiveFeedback
         ' Default cursors are turned off so the cursor built from the item's image is shown.
         e.UseDefaultCursors = False
         If (e.Effect And DragDropEffects.Move) = DragDropEffects.Move Then
@@ -50,7 +50,7 @@ Partial Public Class Main
         End If
     End Sub
 
-    Private Sub galleryControl1_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub galleryControl1_MouseDown(sender As Object, e As MouseEventArgs) Handles GalleryControl_Toolbox.MouseDown
         Dim gallery As GalleryControl = CType(sender, GalleryControl)
         Dim hitInfo As RibbonHitInfo = gallery.CalcHitInfo(e.Location)
         If hitInfo.InGalleryItem Then
@@ -67,7 +67,7 @@ Partial Public Class Main
         dragItemHitInfo = Nothing
     End Sub
 
-    Private Sub galleryControl1_MouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub galleryControl1_MouseMove(sender As Object, e As MouseEventArgs) Handles GalleryControl_Toolbox.MouseMove
         If e.Button = MouseButtons.Left Then
             ' Holding any modifier key suppresses the drag.
             If Control.ModifierKeys <> Keys.None Then
@@ -88,14 +88,14 @@ Partial Public Class Main
         End If
     End Sub
 
-    Private Sub galleryControl2_DragOver(sender As Object, e As DragEventArgs)
+    Private Sub galleryControl2_DragOver(sender As Object, e As DragEventArgs) Handles GalleryControl_Toolbox.DragOver
         If e.Data.GetDataPresent(GetType(GalleryItem)) Then
             e.Data.GetDataPresent(GetType(GalleryItem))
             e.Effect = DragDropEffects.Move
         End If
     End Sub
 
-    Private Sub galleryControl2_DragDrop(sender As Object, e As DragEventArgs)
+    Private Sub galleryControl2_DragDrop(sender As Object, e As DragEventArgs) Handles GalleryControl_Toolbox.DragDrop
         If Not e.Data.GetDataPresent(GetType(GalleryItem)) Then
             Return
         End If

@@ -386,10 +386,12 @@ Public Class class_Tools
             Try
                 ' A rooted Pathname replaces ToolsFolder here, and a relative one is placed
                 ' under it. For example, Pathname "acme\acme.exe" with Nickname "ACME" writes
-                ' ToolsFolder\acme\ACME.tool. A tool whose program lies outside ToolsFolder is
-                ' therefore not found again by LoadTools.
+                ' ToolsFolder\acme\ACME.tool. A tool whose program lies outside ToolsFolder
+                ' keeps its .tool file in ToolsFolder, where LoadTools finds it again.
                 Dim pth As String = Path.Combine(ToolsFolder, t.Pathname)
                 Dim p As String = Path.GetDirectoryName(pth)
+                If Not p.StartsWith(ToolsFolder) Then p = ToolsFolder
+                Directory.CreateDirectory(p)
                 Dim n As String = t.Nickname
                 ' Nothing also equals "" here, so a null nickname becomes "unnamed".
                 If n = "" Then

@@ -173,6 +173,7 @@ namespace DevExpress.XtraBars.Ribbon
             gallery.Changed += OnGalleryChanged;
         }
 
+        [DesignerSerializationVisibility(DesignerSerializationVisibility.Content)] // lets VB code handle Gallery's events
         public BaseGallery Gallery { get; }
         public int DesignGalleryGroupIndex { get; set; }
         public int DesignGalleryItemIndex { get; set; }
