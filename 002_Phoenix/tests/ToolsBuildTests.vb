@@ -1,0 +1,115 @@
+Imports System.Collections.Specialized
+Imports System.Reflection
+
+''' <summary>
+''' The toolbox and Go as the main window runs them: tools kept by Dialog_Tools, the build command
+''' filled from a tool, and a project built with real programs into a disk image by imgtool.
+''' </summary>
+Public Class ToolsBuildTests
+    Implements IDisposable
+
+    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+
+    Public Sub New()
+        Directory.CreateDirectory(dir)
+        Globals.Tools.Clear()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Globals.Tools.Clear()
+        Globals.Project = New class_Project
+        Directory.Delete(dir, True)
+    End Sub
+
+    ''' <summary>
+    ''' Runs one of the main window's own (private) handlers, as its menu item would.
+    ''' </summary>
+    Private Shared Sub RunMain(ByVal name As String, ParamArray args() As Object)
+        GetType(Main).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Global.Phoenix.My.Forms.Main, args)
+    End Sub
+
+    Private Function NewProject(ByVal ParamArray specs() As Class_FileSpecs) As class_Project
+        Globals.Project = New class_Project With {.ProjectMeta = New class_ProjectMeta}
+        Globals.Project.FileSpecs.AddRange(specs)
+        Return Globals.Project
+    End Function
+
+    Private Function SourceFile(ByVal name As String, ByVal text As String) As String
+        Dim pth As String = Path.Combine(Globals.Project.SolutionFolder, name)
+        File.WriteAllText(pth, text)
+        Return pth
+    End Function
+
+    <Fact>
+    Public Sub BuildCommandFillsPlaceholders()
+        Dim functions As New StringCollection From {"1::Verbose::-v::True", "2::Listing::-l::False"}
+        Dim command As String = Global.Phoenix.My.Forms.Main.UnAliasSyntax("{auto} {switches} -o ""{out}"" ""{in}"" -I{toolsfolder}", "/p/a.c", "/p/Output/a.obj", "-O2", functions)
+        Assert.Equal("-v -O2 -o ""/p/Output/a.obj"" ""/p/a.c"" -I" & Globals.ToolsFolder, command)
+    End Sub
+
+    <Theory>
+    <InlineData("/bin/sh", "")>
+    <InlineData("acme/acme.exe", "acme")>
+    Public Sub ToolSetUpInDialogIsLoadedBack(ByVal program As String, ByVal toolFolder As String)
+        Using dialog As New Dialog_Tools
+            dialog.Show()
+            dialog.AddToolButton.PerformClick()
+            Dim tool As class_Tool = dialog.ToolProperties.SelectedObject
+            tool.Nickname = "mytool"
+            tool.Pathname = program
+            dialog.OkButton.PerformClick()
+        End Using
+        Assert.True(File.Exists(Path.Combine(Globals.ToolsFolder, toolFolder, "mytool.tool")))
+        Globals.Tools.LoadTools()
+        Assert.Equal(program, Globals.Tools.FindByName("mytool").Pathname)
+        File.Delete(Path.Combine(Globals.ToolsFolder, toolFolder, "mytool.tool"))
+    End Sub
+
+    <Fact>
+    Public Sub GalleryListsTheToolsAndADraggedItemMoves()
+        Globals.Tools.Add(New class_Tool("shell", "/bin/sh", ""))
+        Globals.Tools.Add(New class_Tool("copy", "/bin/cp", ""))
+        RunMain("ToolGalleryLoad")
+        Dim gallery As DevExpress.XtraBars.Ribbon.GalleryControl = Global.Phoenix.My.Forms.Main.GalleryControl_Toolbox
+        Dim items = gallery.Gallery.Groups(0).Items
+        Assert.Equal({"shell", "copy"}, items.Select(Function(i) i.Caption))
+        Assert.NotNull(items(0).Image)
+        RunMain("galleryControl2_DragDrop", gallery, New DragEventArgs(New DataObject(items(0)), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
+        Assert.Equal({"copy", "shell"}, gallery.Gallery.Groups(0).Items.Select(Function(i) i.Caption))
+    End Sub
+
+    <Fact>
+    Public Sub GoBuildsDisksFirstThenEachFilesAlphaAndBetaSteps()
+        Globals.Tools.Add(New class_Tool("log", "/bin/sh", "-c ""echo {in} >> '{projectfolder}/order.log'"""))
+        Dim text As New Class_FileSpecs With {.ClassName = "Text", .Action = "Build", .Builder = "log", .ObjectAction = "Build", .ObjectBuilder = "log"}
+        Dim disk As New Class_FileSpecs With {.ClassName = "Disk"}
+        NewProject(text, disk)
+        text.DocPath = SourceFile("b.txt", "b")
+        disk.DocPath = SourceFile("d.dsk", "")
+        File.Delete(Path.Combine(Globals.Project.SolutionFolder, "order.log"))
+        RunMain("_GoRun", Nothing, Nothing)
+        Dim readout As String = Global.Phoenix.My.Forms.Main.Readout.Text
+        Assert.True(readout.IndexOf("'" & disk.DocPath & "'") < readout.IndexOf("'" & text.DocPath & "'"))
+        Dim alphaOut As String = Path.Combine(Globals.Project.OutputFolder, "b.obj")
+        Assert.Equal({text.DocPath, alphaOut}, File.ReadAllLines(Path.Combine(Globals.Project.SolutionFolder, "order.log")))
+        Assert.True(File.Exists(Path.Combine(Globals.Project.ProductFolder, "d.dsk")))
+    End Sub
+
+    <Fact>
+    Public Sub GoBuildsAFileWithARealToolAndPutsItIntoTheDiskImage()
+        Globals.Tools.Add(New class_Tool("copy", "/bin/cp", """{in}"" ""{out}"""))
+        Dim disk As New Class_FileSpecs With {.ClassName = "Disk"}
+        Dim text As New Class_FileSpecs With {.ClassName = "Text", .Action = "Build", .Builder = "copy", .[Object] = "HELLO.BIN", .TargetImage = "game.dsk"}
+        NewProject(disk, text)
+        disk.DocPath = Path.Combine(Globals.Project.SolutionFolder, "game.dsk")
+        Assert.True(New SuperClass_VirtualDisk(disk) With {.DocPath = disk.DocPath}.Save())
+        text.DocPath = SourceFile("hello.txt", "HELLO WORLD")
+        RunMain("_GoRun", Nothing, Nothing)
+        Assert.Equal("HELLO WORLD", File.ReadAllText(Path.Combine(Globals.Project.OutputFolder, "HELLO.BIN")))
+        Dim image As String = Path.Combine(Globals.Project.ProductFolder, "game.dsk")
+        Dim listing As New class_IntegratedProcess With {.Program = "imgtool", .Args = "dir coco_jvc_rsdos """ & image & """"}
+        Global.Phoenix.My.Forms.Main.Readout.Clear()
+        listing.Launch()
+        Assert.Contains("HELLO.BIN", Global.Phoenix.My.Forms.Main.Readout.Text)
+    End Sub
+End Class
