@@ -117,7 +117,7 @@ Implements ICloneable
 
         ' Solution folder + Directory + Object. For example, "C:\P", "out" and "a.bin" give
         ' "C:\P\out\a.bin". A rooted Directory replaces the solution folder in Path.Combine.
-        Dim Insource As String = IO.Path.Combine(Project.SolutionFolder, _dir) & "\" & _object
+        Dim Insource As String = IO.Path.Combine(Project.SolutionFolder, _dir) & IO.Path.DirectorySeparatorChar & _object
 
         If _object = "" Then
             Insource = ""
@@ -129,7 +129,7 @@ Implements ICloneable
         str = str.Replace("{switches}", Switches)
         str = str.Replace("{in}", Insource)
         ' {source} always points into the output folder, whatever Directory says.
-        str = str.Replace("{source}", IO.Path.Combine(Project.SolutionFolder, My.Settings.OutputFolder & "\" & _object))
+        str = str.Replace("{source}", IO.Path.Combine(Project.SolutionFolder, My.Settings.OutputFolder & IO.Path.DirectorySeparatorChar & _object))
 
         ' Empty placeholders leave runs of spaces, so this runs after every replacement.
         str = Main.RemoveExtraSpaces(str)

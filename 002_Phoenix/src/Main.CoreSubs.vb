@@ -557,7 +557,6 @@ Partial Public Class Main
 
             Readout.AppendText(vbCrLf & ":Starting post-launch program" & vbCrLf & vbCrLf)
             Project.PostLauncher.Run()
-            Project.PostLauncher.Kill()
         End If
 
         ' Reassigning the object refreshes the grid so the new _lastbuild value shows.
