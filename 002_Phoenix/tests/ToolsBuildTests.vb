@@ -29,7 +29,7 @@ Public Class ToolsBuildTests
     End Sub
 
     Private Function NewProject(ByVal ParamArray specs() As Class_FileSpecs) As class_Project
-        Globals.Project = New class_Project With {.ProjectMeta = New class_ProjectMeta}
+        Globals.Project = New class_Project With {.ProjectMeta = New class_ProjectMeta, .SolutionContainerPath = Path.Combine(dir, "test.phx")}
         Globals.Project.FileSpecs.AddRange(specs)
         Return Globals.Project
     End Function
@@ -76,6 +76,21 @@ Public Class ToolsBuildTests
         Assert.NotNull(items(0).Image)
         RunMain("galleryControl2_DragDrop", gallery, New DragEventArgs(New DataObject(items(0)), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
         Assert.Equal({"copy", "shell"}, gallery.Gallery.Groups(0).Items.Select(Function(i) i.Caption))
+    End Sub
+
+    <Fact>
+    Public Sub SpritesAndTilesOpensTheProjectsTspInTheTsTool()
+        Dim folder As String = Path.Combine(Globals.ToolsFolder, "ts")
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(Path.Combine(folder, "newtsp.tsp"), "tiles")
+        File.Copy("/bin/touch", Path.Combine(folder, "touch"), True)
+        Globals.Tools.Add(New class_Tool("ts", "ts/touch", ""))
+        NewProject().ProjectMeta.Title = "Sprites"
+        Dim tsp As String = Path.Combine(Globals.Project.SolutionFolder, "Sprites")
+        RunMain("_SpriteEditor", Nothing, Nothing)
+        Assert.Equal("tiles", File.ReadAllText(tsp & ".tsp"))
+        Assert.True(File.Exists(tsp))
+        Directory.Delete(folder, True)
     End Sub
 
     <Fact>
