@@ -350,7 +350,7 @@ Partial Public Class Main
 
 #Region " Menu - Activate "
 
-    Private Sub _activationdialog(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub _activationdialog(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles appmenu_ActivateSoftware.ItemClick
         Dialog_Activate.ShowDialog()
         ' Activation is checked again after the dialog closes, so the feature items reflect
         ' any key just entered.
