@@ -1,0 +1,48 @@
+''' <summary>
+''' The audio editor as the program makes it: SuperClass_Audio on its Control_Wave, loading a WAV and
+''' playing it through the control's Play button.
+''' </summary>
+Public Class AudioTests
+    Implements IDisposable
+
+    Private ReadOnly wav As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".wav")
+
+    Public Sub New()
+        ' 2 seconds of 8 kHz mono 16-bit sound, a 440 Hz tone.
+        Using w As New BinaryWriter(File.Create(wav))
+            Dim samples As Integer = 16000
+            w.Write("RIFF".ToCharArray) : w.Write(36 + samples * 2) : w.Write("WAVEfmt ".ToCharArray)
+            w.Write(16) : w.Write(CShort(1)) : w.Write(CShort(1)) : w.Write(8000) : w.Write(16000) : w.Write(CShort(2)) : w.Write(CShort(16))
+            w.Write("data".ToCharArray) : w.Write(samples * 2)
+            For i As Integer = 0 To samples - 1
+                w.Write(CShort(Math.Sin(i * 2 * Math.PI * 440 / 8000) * 12000))
+            Next
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        File.Delete(wav)
+    End Sub
+
+    <Fact>
+    Public Sub WavLoadsWithItsDuration()
+        Dim audio As New SuperClass_Audio(New Class_FileSpecs With {.ClassName = "Audio"})
+        Assert.True(audio.Load(wav))
+        Assert.Equal(wav, audio.DocPath)
+        Assert.Equal(2000, audio.editor.AudioSoundEditor1.GetSoundDuration())
+    End Sub
+
+    <Fact>
+    Public Sub PlayWithASelectionPlaysThatRange()
+        Dim audio As New SuperClass_Audio(New Class_FileSpecs With {.ClassName = "Audio"})
+        audio.Load(wav)
+        Dim sound = audio.editor.AudioSoundEditor1
+        sound.DisplayWaveformAnalyzer.SetSelection(True, 500, 800)
+        audio.editor.SimpleButton1.PerformClick()
+        Threading.Thread.Sleep(100)
+        Assert.InRange(sound.GetPlaybackPosition(), 550, 790)
+        Threading.Thread.Sleep(500)
+        Assert.Equal(800, sound.GetPlaybackPosition())
+    End Sub
+
+End Class
