@@ -1,11 +1,12 @@
 ''' <summary>
 ''' The audio editor as the program makes it: SuperClass_Audio on its Control_Wave, loading a WAV and
-''' playing it through the control's Play button.
+''' playing it through the control's Play and Stop buttons.
 ''' </summary>
 Public Class AudioTests
     Implements IDisposable
 
     Private ReadOnly wav As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".wav")
+    Private ReadOnly audio As New SuperClass_Audio(New Class_FileSpecs With {.ClassName = "Audio"})
 
     Public Sub New()
         ' 2 seconds of 8 kHz mono 16-bit sound, a 440 Hz tone.
@@ -18,31 +19,41 @@ Public Class AudioTests
                 w.Write(CShort(Math.Sin(i * 2 * Math.PI * 440 / 8000) * 12000))
             Next
         End Using
+        Assert.True(audio.Load(wav))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        audio.CloseProperly()
         File.Delete(wav)
     End Sub
 
     <Fact>
     Public Sub WavLoadsWithItsDuration()
-        Dim audio As New SuperClass_Audio(New Class_FileSpecs With {.ClassName = "Audio"})
-        Assert.True(audio.Load(wav))
         Assert.Equal(wav, audio.DocPath)
+        Assert.False(audio.DocChanged)
         Assert.Equal(2000, audio.editor.AudioSoundEditor1.GetSoundDuration())
     End Sub
 
     <Fact>
     Public Sub PlayWithASelectionPlaysThatRange()
-        Dim audio As New SuperClass_Audio(New Class_FileSpecs With {.ClassName = "Audio"})
-        audio.Load(wav)
         Dim sound = audio.editor.AudioSoundEditor1
         sound.DisplayWaveformAnalyzer.SetSelection(True, 500, 800)
         audio.editor.SimpleButton1.PerformClick()
         Threading.Thread.Sleep(100)
         Assert.InRange(sound.GetPlaybackPosition(), 550, 790)
-        Threading.Thread.Sleep(500)
+        Threading.Thread.Sleep(700)
         Assert.Equal(800, sound.GetPlaybackPosition())
+    End Sub
+
+    <Fact>
+    Public Sub PlayWithoutASelectionPlaysTheSoundUntilStop()
+        Dim sound = audio.editor.AudioSoundEditor1
+        audio.editor.SimpleButton1.PerformClick()
+        Threading.Thread.Sleep(300)
+        Assert.InRange(sound.GetPlaybackPosition(), 250, 1990)
+        audio.editor.SimpleButton2.PerformClick()
+        Threading.Thread.Sleep(100)
+        Assert.Equal(0, sound.GetPlaybackPosition())
     End Sub
 
 End Class
