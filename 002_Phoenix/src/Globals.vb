@@ -328,11 +328,24 @@ Public Module Globals
     End Function
 
     ''' <summary>
+    ''' The public half of the seller's key pair. A product key is the seller's signature of the token
+    ''' that the request mail carries; the private half is not in this program, so no key can be made here.
+    ''' </summary>
+    Private Const ActivationPublicKey As String = "<RSAKeyValue><Modulus>lSwh/ztUyNrUbguVX+QckBsT/i+Je0V2XiGkv2pqU9/6HjJOC2y/QYqa3rHNTyEFc8nKoslG83LehYhT6kmHhqXdrrq2jta9XRAUSjnvxVeg4EQXUrhVMQaLT4tSjaIzFeKZ9hIyfcGkfpcw6XOKEoCoJDkBNFSnvYtHm2VnIN8=</Modulus><Exponent>AQAB</Exponent></RSAKeyValue>"
+
+    ''' <summary>
     ''' True only when key is the one that belongs to email.
     ''' </summary>
     Public Function VerifyEncryption(ByVal email As String, ByVal key As String) As Boolean
         If String.IsNullOrWhiteSpace(email) OrElse String.IsNullOrWhiteSpace(key) Then Return False
-        Return String.Equals(EncryptString(email), key.Trim, StringComparison.OrdinalIgnoreCase)
+        Try
+            Using rsa As New System.Security.Cryptography.RSACryptoServiceProvider
+                rsa.FromXmlString(ActivationPublicKey)
+                Return rsa.VerifyData(System.Text.Encoding.UTF8.GetBytes(EncryptString(email)), "SHA256", Convert.FromBase64String(key.Trim))
+            End Using
+        Catch ex As Exception
+            Return False
+        End Try
     End Function
 
     ''' <summary>

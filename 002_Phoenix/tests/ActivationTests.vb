@@ -80,6 +80,10 @@ Public Class ActivationTests
         Assert.Contains("TX-12345", body)
         Assert.Contains("buyer@example.com", body)
         Assert.DoesNotContain("{", body)
+        ' The request carries the e-mail's token, which is not the key.
+        Dim token = Text.RegularExpressions.Regex.Match(body, "Token: ([0-9A-F]+)").Groups(1).Value
+        Assert.NotEmpty(token)
+        Assert.False(VerifyEncryption("buyer@example.com", token))
     End Sub
 
     ''' <summary>
