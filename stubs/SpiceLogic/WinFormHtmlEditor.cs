@@ -58,7 +58,7 @@ namespace SpiceLogic.WinHTMLEditor.WinForm
             }
             set
             {
-                string text = html.Text, title = WebUtility.HtmlEncode(value ?? "");
+                string text = html.Text, title = (value ?? "").Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;");
                 if (TitleTag.IsMatch(text)) text = TitleTag.Replace(text, m => m.Groups[1].Value + title + m.Groups[3].Value, 1);
                 else if (HeadTag.IsMatch(text)) text = HeadTag.Replace(text, m => m.Value + "<title>" + title + "</title>", 1);
                 else if (HtmlTag.IsMatch(text)) text = HtmlTag.Replace(text, m => m.Value + "<head><title>" + title + "</title></head>", 1);
