@@ -33,6 +33,7 @@ namespace QWhale.Editor
                 (i == 0 ? split.Panel1 : split.Panel2).Controls.Add(view);
             }
             ActiveView = views[0];
+            split.GotFocus += (s, e) => ActiveView.Focus();
             Controls.Add(split);
         }
 
