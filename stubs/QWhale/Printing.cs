@@ -37,10 +37,13 @@ namespace QWhale.Editor
             return PrintDialog.ShowDialog();
         }
 
+        // Mono's preview leaves its own controller on the document; the one before is put back so
+        // that printing after a preview still reaches the printer.
         public DialogResult ExecutePrintPreviewDialog()
         {
+            var controller = document.PrintController;
             using (var dialog = new PrintPreviewDialog { Document = document })
-                return dialog.ShowDialog();
+                try { return dialog.ShowDialog(); } finally { document.PrintController = controller; }
         }
 
         public void Print() => document.Print();
