@@ -1,6 +1,5 @@
 // Stand-in for DevExpress.LookAndFeel, DevExpress.Skins and DevExpress.UserSkins: keeps the chosen skin name and
 // knows a small fixed set of skin names; no look is drawn. Written from Phoenix's callers.
-using System;
 using System.Collections.Generic;
 using System.ComponentModel;
 
@@ -13,15 +12,9 @@ namespace DevExpress.LookAndFeel
         // The application-wide look and feel (the one DefaultLookAndFeel and the skin gallery change).
         public static UserLookAndFeel Default { get; } = new UserLookAndFeel();
 
-        string skinName = "DevExpress Style";
-        public string SkinName
-        {
-            get => skinName;
-            set { if (skinName == value) return; skinName = value; StyleChanged?.Invoke(this, EventArgs.Empty); }
-        }
+        public string SkinName { get; set; } = "DevExpress Style";
         public LookAndFeelStyle Style { get; set; } = LookAndFeelStyle.Skin;
         public bool UseDefaultLookAndFeel { get; set; } = true;
-        public event EventHandler StyleChanged;
     }
 
     public class DefaultLookAndFeel : Component
@@ -39,8 +32,7 @@ namespace DevExpress.Skins
         // Names of the skins the stand-in knows; BonusSkins.Register adds the bonus ones.
         public static List<string> SkinNames { get; } = new List<string>
             { "DevExpress Style", "Office 2010 Blue", "Office 2010 Black", "Office 2010 Silver", "Seven", "VS2010" };
-        public static bool AllowFormSkins { get; private set; }
-        public static void EnableFormSkins() { AllowFormSkins = true; }
+        public static void EnableFormSkins() { }
     }
 }
 

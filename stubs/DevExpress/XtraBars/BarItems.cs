@@ -26,9 +26,8 @@ namespace DevExpress.XtraBars
 
     public class ItemClickEventArgs : EventArgs
     {
-        public ItemClickEventArgs(BarItem item, BarItemLink link) { Item = item; Link = link; }
+        public ItemClickEventArgs(BarItem item) { Item = item; }
         public BarItem Item { get; }
-        public BarItemLink Link { get; }
     }
 
     public delegate void ItemClickEventHandler(object sender, ItemClickEventArgs e);
@@ -58,7 +57,7 @@ namespace DevExpress.XtraBars
 
         internal void PerformClick(BarItemLink link)
         {
-            if (Enabled) ItemClick?.Invoke(this, new ItemClickEventArgs(this, link));
+            if (Enabled) ItemClick?.Invoke(this, new ItemClickEventArgs(this));
         }
 
         internal virtual BarItemLink CreateLink() => new BarItemLink(this);
@@ -297,9 +296,6 @@ namespace DevExpress.XtraBars
     {
         readonly List<BarItemLink> links = new List<BarItemLink>();
 
-        public int Count => links.Count;
-        public BarItemLink this[int index] => links[index];
-
         public BarItemLink Add(BarItem item) => Add(item, false);
 
         public BarItemLink Add(BarItem item, bool beginGroup)
@@ -321,15 +317,9 @@ namespace DevExpress.XtraBars
     public class LinkPersistInfo
     {
         public LinkPersistInfo(BarItem item) { Item = item; }
-        public LinkPersistInfo(BarLinkUserDefines userDefine, BarItem item, BarItemPaintStyle paintStyle) : this(item)
-        {
-            UserDefine = userDefine;
-            PaintStyle = paintStyle;
-        }
+        public LinkPersistInfo(BarLinkUserDefines userDefine, BarItem item, BarItemPaintStyle paintStyle) : this(item) { }
 
         public BarItem Item { get; }
-        public BarLinkUserDefines UserDefine { get; }
-        public BarItemPaintStyle PaintStyle { get; }
     }
 
     public class LinksInfo : List<LinkPersistInfo> { }

@@ -74,11 +74,8 @@ namespace DevExpress.XtraBars.Ribbon
     {
         readonly List<RibbonPageGroup> groups = new List<RibbonPageGroup>();
 
-        public int Count => groups.Count;
-        public RibbonPageGroup this[int index] => groups[index];
         public void Add(RibbonPageGroup group) { groups.Add(group); BarChanges.Raise(); }
         public void AddRange(RibbonPageGroup[] items) { groups.AddRange(items); BarChanges.Raise(); }
-        public void Remove(RibbonPageGroup group) { groups.Remove(group); BarChanges.Raise(); }
         public void Clear() { groups.Clear(); BarChanges.Raise(); }
         public IEnumerator<RibbonPageGroup> GetEnumerator() => groups.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => groups.GetEnumerator();

@@ -138,16 +138,12 @@ namespace DevExpress.XtraEditors
                 int i = value == null ? -1 : Items.IndexOf(value);
                 if (i >= 0) SelectedIndex = i; else Text = Convert.ToString(value);
                 settingValue = false;
-                EditValueChanged?.Invoke(this, EventArgs.Empty);
             }
         }
-        public event EventHandler EditValueChanged;
 
         void TakeValue(object value)
         {
-            if (settingValue || Equals(editValue, value)) return;
-            editValue = value;
-            EditValueChanged?.Invoke(this, EventArgs.Empty);
+            if (!settingValue) editValue = value;
         }
 
         protected override void OnTextChanged(EventArgs e)
@@ -181,13 +177,6 @@ namespace DevExpress.XtraEditors
             get => Value;
             set { if (value != null) Value = Convert.ToDateTime(value); }
         }
-        public event EventHandler EditValueChanged;
-
-        protected override void OnValueChanged(EventArgs e)
-        {
-            EditValueChanged?.Invoke(this, EventArgs.Empty);
-            base.OnValueChanged(e);
-        }
     }
 
     // A picture box whose EditValue is its image.
@@ -217,8 +206,7 @@ namespace DevExpress.XtraEditors
         public object EditValue
         {
             get => Image;
-            set { Image = value as Image; EditValueChanged?.Invoke(this, EventArgs.Empty); }
+            set => Image = value as Image;
         }
-        public event EventHandler EditValueChanged;
     }
 }

@@ -21,9 +21,8 @@ namespace DevExpress.XtraEditors.Controls
     // A button drawn inside an editor (drop-down arrow, spin buttons and so on).
     public class EditorButton
     {
-        public EditorButton() : this(ButtonPredefines.Ellipsis) { }
-        public EditorButton(ButtonPredefines kind) { Kind = kind; }
-        public ButtonPredefines Kind { get; set; }
+        public EditorButton() { }
+        public EditorButton(ButtonPredefines kind) { }
     }
 
     public class EditorButtonCollection : List<EditorButton> { }
@@ -32,9 +31,7 @@ namespace DevExpress.XtraEditors.Controls
     public class ComboBoxItemCollection : List<object>
     {
         public event EventHandler Changed;
-        public new void Add(object item) { base.Add(item); Changed?.Invoke(this, EventArgs.Empty); }
         public new void AddRange(IEnumerable<object> items) { base.AddRange(items); Changed?.Invoke(this, EventArgs.Empty); }
-        public new void Clear() { base.Clear(); Changed?.Invoke(this, EventArgs.Empty); }
     }
 }
 

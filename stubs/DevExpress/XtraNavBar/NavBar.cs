@@ -74,7 +74,6 @@ namespace DevExpress.XtraNavBar
         public NavBarHitTest HitTest { get; internal set; }
         public NavBarGroup Group { get; internal set; }
         public NavBarItemLink Link { get; internal set; }
-        public Point HitPoint { get; internal set; }
     }
 
     public class OptionsNavPane
@@ -156,7 +155,7 @@ namespace DevExpress.XtraNavBar
 
         public NavBarHitInfo CalcHitInfo(Point pt)
         {
-            var hi = new NavBarHitInfo { HitPoint = pt };
+            var hi = new NavBarHitInfo();
             foreach (var r in Rows())
                 if (r.Bounds.Contains(pt))
                 {

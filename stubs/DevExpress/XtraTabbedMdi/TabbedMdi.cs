@@ -23,8 +23,6 @@ namespace DevExpress.XtraTab.ViewInfo
     public class BaseTabHitInfo
     {
         public XtraTabHitTest HitTest { get; internal set; }
-        public Point HitPoint { get; internal set; }
-        public DevExpress.XtraTabbedMdi.XtraMdiTabPage Page { get; internal set; }
     }
 }
 
@@ -41,11 +39,7 @@ namespace DevExpress.XtraTabbedMdi
         public string Text => MdiChild.Text;
     }
 
-    public class MdiTabPageEventArgs : EventArgs
-    {
-        public MdiTabPageEventArgs(XtraMdiTabPage page) { Page = page; }
-        public XtraMdiTabPage Page { get; }
-    }
+    public class MdiTabPageEventArgs : EventArgs { }
 
     public delegate void MdiTabPageEventHandler(object sender, MdiTabPageEventArgs e);
 
@@ -85,12 +79,6 @@ namespace DevExpress.XtraTabbedMdi
             set { multiLine = value; strip.Arrange(); }
         }
 
-        public XtraMdiTabPage SelectedPage
-        {
-            get => selected;
-            set => value?.MdiChild.Activate();
-        }
-
         public Form MdiParent
         {
             get => mdiParent;
@@ -102,8 +90,7 @@ namespace DevExpress.XtraTabbedMdi
 
         public BaseTabHitInfo CalcHitInfo(Point point)
         {
-            var page = strip.PageAt(point);
-            return new BaseTabHitInfo { HitPoint = point, Page = page, HitTest = page != null ? XtraTabHitTest.PageHeader : XtraTabHitTest.None };
+            return new BaseTabHitInfo { HitTest = strip.PageAt(point) != null ? XtraTabHitTest.PageHeader : XtraTabHitTest.None };
         }
 
         // Finds the parent's MDI client (it appears once the parent becomes an MDI container) and puts
@@ -137,7 +124,7 @@ namespace DevExpress.XtraTabbedMdi
             child.WindowState = FormWindowState.Maximized;
             child.TextChanged += ChildTextChanged;
             strip.Arrange();
-            PageAdded?.Invoke(this, new MdiTabPageEventArgs(page));
+            PageAdded?.Invoke(this, new MdiTabPageEventArgs());
         }
 
         void RemovePage(Form child)
@@ -147,7 +134,7 @@ namespace DevExpress.XtraTabbedMdi
             Pages.Remove(page);
             child.TextChanged -= ChildTextChanged;
             strip.Arrange();
-            PageRemoved?.Invoke(this, new MdiTabPageEventArgs(page));
+            PageRemoved?.Invoke(this, new MdiTabPageEventArgs());
             if (page == selected) Select(Pages.Count > 0 ? mdiParent.ActiveMdiChild : null);
         }
 
