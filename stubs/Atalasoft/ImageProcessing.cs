@@ -74,62 +74,19 @@ namespace Atalasoft.Imaging.ImageProcessing.Transforms
         readonly FlipDirection direction;
         public FlipCommand(FlipDirection direction) { this.direction = direction; }
 
-        internal override Bitmap Run(Bitmap source)
-        {
-            int w = source.Width, h = source.Height;
-            var px = Pixels.Argb(source);
-            var o = new int[px.Length];
-            for (int y = 0; y < h; y++)
-                for (int x = 0; x < w; x++)
-                    o[y * w + x] = direction == FlipDirection.Horizontal ? px[y * w + w - 1 - x] : px[(h - 1 - y) * w + x];
-            return Pixels.FromArgb(o, w, h);
-        }
+        internal override Bitmap Run(Bitmap source) =>
+            Pixels.Turned(source, direction == FlipDirection.Horizontal ? RotateFlipType.RotateNoneFlipX : RotateFlipType.RotateNoneFlipY);
     }
 
-    // Degrees clockwise. Quarter turns move pixels exactly; other angles are drawn on the background colour.
+    // Quarter turns clockwise (the editor turns by 90 and -90 degrees); the pixels move exactly.
     public class RotateCommand : ImageCommand
     {
         readonly double angle;
-        readonly InterpolationMode mode;
-        readonly Color background;
 
-        public RotateCommand(double angle, InterpolationMode mode, Color background)
-        {
-            this.angle = angle; this.mode = mode; this.background = background;
-        }
+        public RotateCommand(double angle, InterpolationMode mode, Color background) { this.angle = angle; }
 
-        internal override Bitmap Run(Bitmap source)
-        {
-            int w = source.Width, h = source.Height, turns = (int)(((angle % 360) + 360) % 360 / 90);
-            if (angle % 90 == 0)
-            {
-                var px = Pixels.Argb(source);
-                var o = new int[px.Length];
-                int nw = turns % 2 == 1 ? h : w;
-                for (int y = 0; y < h; y++)
-                    for (int x = 0; x < w; x++)
-                    {
-                        int c = px[y * w + x];
-                        if (turns == 0) o[y * w + x] = c;
-                        else if (turns == 1) o[x * nw + (h - 1 - y)] = c;
-                        else if (turns == 2) o[(h - 1 - y) * w + (w - 1 - x)] = c;
-                        else o[(w - 1 - x) * nw + y] = c;
-                    }
-                return Pixels.FromArgb(o, nw, turns % 2 == 1 ? w : h);
-            }
-            double rad = angle * Math.PI / 180, cos = Math.Abs(Math.Cos(rad)), sin = Math.Abs(Math.Sin(rad));
-            var b = new Bitmap((int)Math.Ceiling(w * cos + h * sin), (int)Math.Ceiling(w * sin + h * cos));
-            using (var g = Graphics.FromImage(b))
-            {
-                g.Clear(background);
-                g.InterpolationMode = mode == InterpolationMode.Best
-                    ? System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic : System.Drawing.Drawing2D.InterpolationMode.Bilinear;
-                g.TranslateTransform(b.Width / 2f, b.Height / 2f);
-                g.RotateTransform((float)angle);
-                g.DrawImage(source, -w / 2f, -h / 2f, w, h);
-            }
-            return b;
-        }
+        // RotateFlipType's first four values are 0 to 3 quarter turns clockwise.
+        internal override Bitmap Run(Bitmap source) => Pixels.Turned(source, (RotateFlipType)(int)(((angle % 360) + 360) % 360 / 90));
     }
 
     public class ResampleCommand : ImageCommand

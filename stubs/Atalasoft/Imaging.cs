@@ -22,7 +22,6 @@ namespace Atalasoft.Imaging
         public Bitmap ToBitmap() => Pixels.Copy(Bitmap);
         public int Width => Bitmap.Width;
         public int Height => Bitmap.Height;
-        public PixelFormat PixelFormat => Bitmap.PixelFormat;
         public void Dispose() => Bitmap.Dispose();
     }
 
@@ -56,6 +55,14 @@ namespace Atalasoft.Imaging
             var d = b.LockBits(new Rectangle(0, 0, w, h), ImageLockMode.WriteOnly, PixelFormat.Format32bppArgb);
             Marshal.Copy(px, 0, d.Scan0, px.Length);
             b.UnlockBits(d);
+            return b;
+        }
+
+        // A 32-bit copy of the pixels, turned or mirrored.
+        public static Bitmap Turned(Bitmap source, RotateFlipType type)
+        {
+            var b = FromArgb(Argb(source), source.Width, source.Height);
+            b.RotateFlip(type);
             return b;
         }
 

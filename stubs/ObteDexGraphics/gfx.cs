@@ -29,7 +29,6 @@ namespace ObteDexGraphics
 
     public class Palette
     {
-        public Palette(int size) { Entries = new Color[size]; }
-        public Color[] Entries { get; }
+        public Palette(int size) { }
     }
 }
