@@ -6,6 +6,13 @@ namespace AudioSoundEditor.Tests
     public class RuleTests
     {
         [Fact]
+        public void InitEditor_Twice_IsRefused()
+        {
+            using (Editor ed = new Editor())
+                Assert.Equal(enumErrorCodes.ERR_ALREADY_INITIALIZED, ed.Control.InitEditor());
+        }
+
+        [Fact]
         public void InitNoPlayback_CannotPlay_UntilResetControl()
         {
             using (Editor ed = new Editor(false))

@@ -1,6 +1,5 @@
 using System;
 using System.Drawing;
-using System.IO;
 using System.Windows.Forms;
 using Xunit;
 
@@ -12,35 +11,22 @@ namespace AudioSoundEditor.Tests
     public class ViewTests : IDisposable
     {
         static readonly Color Peak = Color.FromArgb(0, 255, 0);
-        readonly string m_strWav = Path.Combine(Path.GetTempPath(), "viewtests_" + Guid.NewGuid().ToString("N") + ".wav");
-        readonly Form m_form = new Form();
+        readonly Editor m_ed = new Editor();
         readonly Panel m_panel = new Panel { Size = new Size(200, 100) };
-        readonly AudioSoundEditor m_editor = new AudioSoundEditor();
+        readonly AudioSoundEditor m_editor;
+        readonly string m_strWav;
 
         public ViewTests()
         {
             short[] samples = new short[8000];
             for (int i = 0; i < 4000; i++)
                 samples[i] = (short)(28000 * Math.Sin(2 * Math.PI * 440 * i / 8000));
-            using (BinaryWriter w = new BinaryWriter(File.Create(m_strWav)))
-            {
-                w.Write("RIFF".ToCharArray()); w.Write(36 + 16000); w.Write("WAVEfmt ".ToCharArray());
-                w.Write(16); w.Write((short)1); w.Write((short)1); w.Write(8000); w.Write(16000); w.Write((short)2); w.Write((short)16);
-                w.Write("data".ToCharArray()); w.Write(16000);
-                foreach (short s in samples)
-                    w.Write(s);
-            }
-            m_form.Controls.Add(m_panel);
-            m_form.Controls.Add(m_editor);
-            m_form.Show();
-            m_editor.InitEditor();
+            m_strWav = m_ed.Wav("view.wav", 8000, new[] { samples });
+            m_ed.Form.Controls.Add(m_panel);
+            m_editor = m_ed.Control;
         }
 
-        public void Dispose()
-        {
-            m_form.Dispose();
-            File.Delete(m_strWav);
-        }
+        public void Dispose() => m_ed.Dispose();
 
         static int PeakPixels(Bitmap bmp, int x, int nHeight)
         {
@@ -54,7 +40,7 @@ namespace AudioSoundEditor.Tests
         [Fact]
         public void Analyzer_AfterLoadAndAnalysis_DrawsTheSoundsPeaks()
         {
-            string strPng = Path.ChangeExtension(m_strWav, ".png");
+            string strPng = m_ed.File("view.png");
             WaveformAnalyzer analyzer = m_editor.DisplayWaveformAnalyzer;
             Assert.Equal(enumErrorCodes.ERR_NOERROR, analyzer.Create(m_panel.Handle, 0, 0, 200, 100));
             Assert.Equal(enumErrorCodes.ERR_NOERROR, m_editor.LoadSound(m_strWav));
@@ -67,7 +53,6 @@ namespace AudioSoundEditor.Tests
                 Assert.InRange(PeakPixels(bmp, 50, 84), 60, 84);
                 Assert.Equal(1, PeakPixels(bmp, 150, 84));
             }
-            File.Delete(strPng);
         }
 
         [Fact]
