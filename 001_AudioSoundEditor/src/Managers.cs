@@ -1,41 +1,35 @@
 namespace AudioSoundEditor
 {
-    // Managers whose calls reach the engine through the editor given to Init. The library uses
-    // only their Init so far: InitEditor and InitEditorNoPlayback hand them the editor.
+    // Managers the library only hands the editor to (InitEditor and InitEditorNoPlayback call their
+    // Init); nothing else of them is called, so they keep nothing.
 
     public class EffectsMan
     {
-        private AudioSoundEditor m_editor;
-        internal void Init(AudioSoundEditor sender) { m_editor = sender; }
+        internal void Init(AudioSoundEditor sender) { }
     }
 
     public class TagsEditorMan
     {
-        private AudioSoundEditor m_editor;
-        internal void Init(AudioSoundEditor sender) { m_editor = sender; }
+        internal void Init(AudioSoundEditor sender) { }
     }
 
     public class SoundComposerMan
     {
-        private AudioSoundEditor m_editor;
-        internal void Init(AudioSoundEditor sender) { m_editor = sender; }
+        internal void Init(AudioSoundEditor sender) { }
     }
 
     public class ZipMan
     {
-        private AudioSoundEditor m_editor;
-        internal void Init(AudioSoundEditor sender) { m_editor = sender; }
+        internal void Init(AudioSoundEditor sender) { }
     }
 
     public class TracksBoard
     {
-        private AudioSoundEditor m_editor;
-        internal void Init(AudioSoundEditor sender) { m_editor = sender; }
+        internal void Init(AudioSoundEditor sender) { }
     }
 
     public class DownloaderEd
     {
-        private AudioSoundEditor m_editor;
-        internal void Init(AudioSoundEditor sender) { m_editor = sender; }
+        internal void Init(AudioSoundEditor sender) { }
     }
 }
