@@ -281,7 +281,7 @@ Partial Public Class Main
         End If
     End Sub
 
-    Private Sub ProjectMetaChanged(ByVal s As Object, ByVal e As PropertyValueChangedEventArgs)
+    Private Sub ProjectMetaChanged(ByVal s As Object, ByVal e As PropertyValueChangedEventArgs) Handles props_Project.PropertyValueChanged
         Dim oldValue As Object
         Dim newValue As Object
         Dim changedProperty As String = e.ChangedItem.PropertyDescriptor.Name
@@ -292,7 +292,7 @@ Partial Public Class Main
         props_Project.Refresh()
     End Sub
 
-    Private Sub PreBuildPropertyChanged(ByVal s As Object, ByVal e As PropertyValueChangedEventArgs)
+    Private Sub PreBuildPropertyChanged(ByVal s As Object, ByVal e As PropertyValueChangedEventArgs) Handles PreBuildProps.PropertyValueChanged
         Dim oldValue As Object
         Dim newValue As Object
         Dim changedProperty As String = e.ChangedItem.PropertyDescriptor.Name
@@ -361,7 +361,7 @@ Partial Public Class Main
 
 #Region " Menu - Open "
 
-    Private Sub _openprojectdialog(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub _openprojectdialog(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles appmenu_OpenProject.ItemClick
         OpenProjectByDialog()
     End Sub
 

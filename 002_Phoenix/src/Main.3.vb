@@ -79,49 +79,49 @@ Partial Public Class Main
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub SelectAllToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem2.ItemClick
+    Private Sub SelectAllToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem2.ItemClick, tidybar_SelectAll.ItemClick
         Try
             Dim ed As SubClass_MyBase = GetActiveEditor()
             ed.SelectAll()
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub CutToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem7.ItemClick
+    Private Sub CutToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem7.ItemClick, tidybar_Cut.ItemClick
         Try
             Dim ed As SubClass_MyBase = GetActiveEditor()
             ed.CutSelection()
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub CopyToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem6.ItemClick
+    Private Sub CopyToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem6.ItemClick, tidybar_Copy.ItemClick
         Try
             Dim ed As SubClass_MyBase = GetActiveEditor()
             ed.CopySelection()
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub PasteToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem3.ItemClick
+    Private Sub PasteToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem3.ItemClick, tidybar_Paste.ItemClick
         Try
             Dim ed As SubClass_MyBase = GetActiveEditor()
             ed.PasteSelection()
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub DeleteToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem8.ItemClick
+    Private Sub DeleteToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem8.ItemClick, tidybar_Delete.ItemClick
         Try
             Dim ed As SubClass_MyBase = GetActiveEditor()
             ed.DeleteSelection()
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub UndoToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem9.ItemClick
+    Private Sub UndoToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem9.ItemClick, tidybar_Undo.ItemClick
         Try
             Dim ed As SubClass_MyBase = GetActiveEditor()
             ed.Undo()
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub RedoToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem10.ItemClick
+    Private Sub RedoToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem10.ItemClick, tidybar_Redo.ItemClick
         Try
             Dim ed As SubClass_MyBase = GetActiveEditor()
             ed.Redo()
@@ -184,7 +184,7 @@ Partial Public Class Main
     ''' The three licence values are read before Reset because Reset discards them; they are then
     ''' put back so that only the other settings return to their defaults.
     ''' </summary>
-    Private Sub SetDefaults(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub SetDefaults(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles bmi_ResetGUI.ItemClick
         Dim lic As String = My.Settings.ProductKey
         Dim um As String = My.Settings.CustomerEmail
         Dim ss As String = My.Settings.TransactionID
@@ -195,13 +195,13 @@ Partial Public Class Main
         SaveAll(False)
         Dispose() : Windows.Forms.Application.Restart()
     End Sub
-    Private Sub ResetPanels(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub ResetPanels(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles bmi_ResetPanels.ItemClick
         bResetPanels = True
         SaveAll(False)
         Dispose() : Windows.Forms.Application.Restart()
     End Sub
 
-    Private Sub _ClickedLayoutGalleryItem(sender As System.Object, e As DevExpress.XtraBars.Ribbon.GalleryItemClickEventArgs)
+    Private Sub _ClickedLayoutGalleryItem(sender As System.Object, e As DevExpress.XtraBars.Ribbon.GalleryItemClickEventArgs) Handles RibbonGallery_Layouts.GalleryItemClick
         Dim item As GalleryItem = e.Item
         ' Each slot is stored as <Tag>.xml in LayoutsFolder. The copy comes after SaveAll and just
         ' before the restart; if the slot file is missing, the copy throws, the message is shown
@@ -216,7 +216,7 @@ Partial Public Class Main
         End Try
     End Sub
 
-    Private Sub _hoveringoverbargalleryitem(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.Ribbon.GalleryItemEventArgs)
+    Private Sub _hoveringoverbargalleryitem(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.Ribbon.GalleryItemEventArgs) Handles RibbonGallery_Layouts.GalleryItemHover
         Try
             BarGalleryItemHovering = e.Item
         Catch ex As Exception
@@ -400,7 +400,7 @@ Partial Public Class Main
     End Sub
 
 #Region "Clear Readout Text Box"
-    Private Sub _clearreadoutwindow(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _clearreadoutwindow(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles popupmenu_ClearReadoutWindow.Click
         Readout.Clear()
     End Sub
 #End Region
@@ -587,7 +587,7 @@ Partial Public Class Main
         FileNav.SelectedLink = Nothing
         Return item
     End Function
-    Private Sub _NavBarLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub _NavBarLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles FileNav.MouseClick
         Dim p As System.Drawing.Point = Windows.Forms.Control.MousePosition
         Dim hi As NavBarHitInfo = FileNav.CalcHitInfo(e.Location)
         If hi.HitTest = NavBarHitTest.Link Then
@@ -603,7 +603,7 @@ Partial Public Class Main
     ''' An editor is created only when the item has no open form, and its form is added only if Load
     ''' succeeds.
     ''' </summary>
-    Private Sub _NavBarLinkDoubleClicked(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub _NavBarLinkDoubleClicked(ByVal sender As Object, ByVal e As MouseEventArgs) Handles FileNav.MouseDoubleClick
         Dim p As System.Drawing.Point = Windows.Forms.Control.MousePosition
         Dim hi As NavBarHitInfo = FileNav.CalcHitInfo(e.Location)
         If hi.HitTest = NavBarHitTest.Link Then

@@ -566,7 +566,8 @@ Partial Public Class Main
                         projectPathname = IO.Path.Combine(bundleFolder, IO.Path.GetFileName(projectPathname))
                         IO.Directory.CreateDirectory(bundleFolder)
                         System.IO.Directory.SetCurrentDirectory(bundleFolder)
-                        System.Diagnostics.Process.Start("explorer.exe", bundleFolder)
+                        'show the folder with the system's file browser, where there is one
+                        Try : System.Diagnostics.Process.Start(If(IO.Path.DirectorySeparatorChar = "\"c, "explorer.exe", "xdg-open"), bundleFolder) : Catch : End Try
                     Catch ex As Exception
                         MsgBox("There was a problem trying to create a temporary folder to store your serialized project", MsgBoxStyle.Exclamation)
                     End Try
@@ -611,7 +612,7 @@ Partial Public Class Main
 
                         If Not isUrl(pathname) Then
                             Dim dpath As String = pathname.Replace("/", "\")
-                            If dpath.ToLower.StartsWith(Globals.Project.SolutionFolder.ToLower) Then
+                            If dpath.ToLower.StartsWith(Globals.Project.SolutionFolder.Replace("/", "\").ToLower) Then
                                 specs.DocPath = dpath.Remove(0, Globals.Project.SolutionFolder.Length + 1)
                             End If
                         End If
@@ -627,7 +628,8 @@ Partial Public Class Main
 
 
                 'Super important! Needed just in case the fellow saves again!
-                'replace relative solution pathnames with full localized pathnames for each file spec
+                'replace relative solution pathnames with full localized pathnames for each file spec, from the solution folder (a bundle was written from its own folder)
+                If Bundled Then System.IO.Directory.SetCurrentDirectory(Globals.Project.SolutionFolder)
                 For Each specs As Class_FileSpecs In Globals.Project.FileSpecs
                     Try
                         If Not isUrl(specs.DocPath) Then

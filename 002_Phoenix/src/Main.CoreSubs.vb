@@ -9,7 +9,7 @@ Partial Public Class Main
     ''' The drop starts out rejected. Only a successful load below sets Move, so any early exit or
     ''' swallowed exception leaves the item in its old group.
     ''' </summary>
-    Private Sub navbarlinkdropped(ByVal sender As Object, ByVal e As DevExpress.XtraNavBar.ViewInfo.NavBarDragDropEventArgs)
+    Private Sub navbarlinkdropped(ByVal sender As Object, ByVal e As DevExpress.XtraNavBar.ViewInfo.NavBarDragDropEventArgs) Handles FileNav.NavDragDrop
         e.Effect = DragDropEffects.None
         Try
             Dim link As DevExpress.XtraNavBar.NavBarItemLink = TryCast(e.Data.GetData(GetType(DevExpress.XtraNavBar.NavBarItemLink)), DevExpress.XtraNavBar.NavBarItemLink)
@@ -370,7 +370,7 @@ Partial Public Class Main
 
 #Region "  File Nav Popup"
 
-    Private Sub navpopupCloseForm(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub navpopupCloseForm(ByVal sender As Object, ByVal e As EventArgs) Handles navpopup_CloseForm.Click
         Dim specs As Class_FileSpecs = SpecsForNavBarItem(FileNav.SelectedLink.Item)
         CloseForm(specs.EditorForm)
     End Sub

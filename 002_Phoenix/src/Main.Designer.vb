@@ -1337,6 +1337,7 @@ Partial Class Main
         '
         Me.Readout.BackColor = System.Drawing.Color.White
         Me.Readout.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.Readout.ContextMenuStrip = Me.popupmenu_Readout
         Me.Readout.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Readout.Font = New System.Drawing.Font("OCR-A II", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Readout.HideSelection = False

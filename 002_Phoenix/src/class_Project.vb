@@ -22,9 +22,9 @@ Public Class class_Project
 
     Public ReadOnly Property SolutionFolder() As String
         Get
-            ' Only a path containing ":\" (drive-letter form) counts. UNC and relative paths fall
-            ' back to ProjectsFolder.
-            If SolutionContainerPath.Contains(":\") = True Then
+            ' Only a full local path counts: one containing ":\" (drive-letter form), or one from the
+            ' root where "/" is the separator. UNC and relative paths fall back to ProjectsFolder.
+            If SolutionContainerPath.Contains(":\") = True OrElse (IO.Path.DirectorySeparatorChar = "/"c AndAlso SolutionContainerPath.StartsWith("/")) Then
                 Return IO.Path.GetFullPath(IO.Path.GetDirectoryName(SolutionContainerPath))
             Else
                 Return (IO.Path.GetFullPath(ProjectsFolder))
