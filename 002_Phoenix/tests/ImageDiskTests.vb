@@ -93,8 +93,9 @@ Public Class ImageDiskTests
 
     <Fact>
     Public Sub DiskSaveCreatesTheImageWithImgtoolAndKeepsItsSpecs()
-        Dim docPath As String = Path.Combine(Globals.ProjectsFolder, "my disk.dsk")
-        File.Delete(docPath)
+        ' The image is made in the solution folder of the open project.
+        Globals.Project = New class_Project With {.SolutionContainerPath = Path.Combine(dir, "disks.phx")}
+        Dim docPath As String = Path.Combine(dir, "my disk.dsk")
         Dim ed As New SuperClass_VirtualDisk(New Class_FileSpecs With {.ClassName = "Disk"})
         ed.Load(docPath)
         ed.editor.numericalTracks.Value = 40
@@ -108,8 +109,6 @@ Public Class ImageDiskTests
         Assert.Equal(40D, reopened.editor.numericalTracks.Value)
         Assert.Equal(2D, reopened.editor.numericalHeads.Value)
         Assert.Equal("360K", reopened.editor.diskkbytes.Text)
-        File.Delete(docPath)
-        File.Delete(docPath & ".designer")
     End Sub
 
     <Theory>

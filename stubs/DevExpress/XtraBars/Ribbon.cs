@@ -129,7 +129,7 @@ namespace DevExpress.XtraBars.Ribbon
         internal const int GroupHeight = 72;
         const int CaptionHeight = 18;
 
-        readonly ToolStrip header = new ToolStrip { GripStyle = ToolStripGripStyle.Hidden, Dock = DockStyle.Top, CanOverflow = false, LayoutStyle = ToolStripLayoutStyle.Flow };
+        readonly ToolStrip header = new ToolStrip { GripStyle = ToolStripGripStyle.Hidden, Dock = DockStyle.Top, CanOverflow = false };
         readonly FlowLayoutPanel body = new FlowLayoutPanel { Dock = DockStyle.Fill, WrapContents = false, AutoScroll = true };
         RibbonPage selectedPage;
         bool minimized, pending;
@@ -235,6 +235,17 @@ namespace DevExpress.XtraBars.Ribbon
                 app.Click += (s, e) => menu.ShowPopup(header.PointToScreen(new Point(app.Bounds.Left, app.Bounds.Bottom)));
                 header.Items.Add(app);
             }
+            // The page tabs come before the quick-access items, so a narrow window cuts quick-access items, not tabs.
+            var selected = SelectedPage;
+            foreach (var page in Pages)
+            {
+                var p = page;
+                var tab = new ToolStripButton(p.Text) { Checked = p == selected, DoubleClickEnabled = true };
+                tab.Click += (s, e) => { selectedPage = p; if (minimized) minimized = false; RequestRebuild(); };
+                tab.DoubleClick += (s, e) => Minimized = !minimized;
+                header.Items.Add(tab);
+            }
+            header.Items.Add(new ToolStripSeparator());
             foreach (var link in Toolbar.ItemLinks)
             {
                 var t = link.Item.CreateToolItem(link);
@@ -245,16 +256,6 @@ namespace DevExpress.XtraBars.Ribbon
                 }
                 header.Items.Add(t);
             }
-            if (header.Items.Count > 0) header.Items.Add(new ToolStripSeparator());
-            var selected = SelectedPage;
-            foreach (var page in Pages)
-            {
-                var p = page;
-                var tab = new ToolStripButton(p.Text) { Checked = p == selected, DoubleClickEnabled = true };
-                tab.Click += (s, e) => { selectedPage = p; if (minimized) minimized = false; RequestRebuild(); };
-                tab.DoubleClick += (s, e) => Minimized = !minimized;
-                header.Items.Add(tab);
-            }
 
             if (!minimized && selected != null)
                 foreach (var g in selected.Groups)
@@ -262,7 +263,7 @@ namespace DevExpress.XtraBars.Ribbon
             body.Visible = !minimized;
             int width = 0;
             foreach (Control c in body.Controls) width += c.Width + c.Margin.Horizontal;
-            Height = header.GetPreferredSize(new Size(ClientSize.Width, 0)).Height + (minimized ? 0 : GroupHeight + CaptionHeight + 8)
+            Height = header.PreferredSize.Height + (minimized ? 0 : GroupHeight + CaptionHeight + 8)
                 + (!minimized && width > ClientSize.Width ? SystemInformation.HorizontalScrollBarHeight : 0);
             ResumeLayout(true);
         }
