@@ -109,25 +109,23 @@ Public Module Globals
     ''' The editor is kept in its form's Tag.
     ''' </summary>
     Public Function GetActiveEditor() As SubClass_MyBase
-        Dim frm As XtraForm = GetActiveForm()
-        If frm Is Nothing Then Return Nothing
-        Return TryCast(frm.Tag, SubClass_MyBase)
+        Return TryCast(GetActiveForm()?.Tag, SubClass_MyBase)
+    End Function
+
+    ''' <summary>
+    ''' The file specs whose form, editor or Components item (keyOf) is key; none for Nothing.
+    ''' </summary>
+    Private Function FindSpecs(ByVal key As Object, ByVal keyOf As Func(Of Class_FileSpecs, Object)) As Class_FileSpecs
+        If key Is Nothing Then Return Nothing
+        Return Project.FileSpecs.Cast(Of Class_FileSpecs).FirstOrDefault(Function(specs) keyOf(specs) Is key)
     End Function
 
     Public Function SpecsForForm(ByVal frm As XtraForm) As Class_FileSpecs
-        If frm Is Nothing Then Return Nothing
-        For Each specs As Class_FileSpecs In Project.FileSpecs
-            If specs.EditorForm Is frm Then Return specs
-        Next
-        Return Nothing
+        Return FindSpecs(frm, Function(specs) specs.EditorForm)
     End Function
 
     Public Function SpecsForEditor(ByVal editor As SubClass_MyBase) As Class_FileSpecs
-        If editor Is Nothing Then Return Nothing
-        For Each specs As Class_FileSpecs In Project.FileSpecs
-            If specs.EditorForm IsNot Nothing AndAlso specs.EditorForm.Tag Is editor Then Return specs
-        Next
-        Return Nothing
+        Return FindSpecs(editor, Function(specs) specs.EditorForm?.Tag)
     End Function
 
     Public Function SpecsForActiveEditor() As Class_FileSpecs
@@ -135,29 +133,19 @@ Public Module Globals
     End Function
 
     Public Function SpecsForNavBarItem(ByVal item As NavBarItem) As Class_FileSpecs
-        If item Is Nothing Then Return Nothing
-        For Each specs As Class_FileSpecs In Project.FileSpecs
-            If specs.NavBarItem Is item Then Return specs
-        Next
-        Return Nothing
+        Return FindSpecs(item, Function(specs) specs.NavBarItem)
     End Function
 
     Public Function FormForNavBarItem(ByVal item As NavBarItem) As XtraForm
-        Dim specs As Class_FileSpecs = SpecsForNavBarItem(item)
-        If specs Is Nothing Then Return Nothing
-        Return specs.EditorForm
+        Return SpecsForNavBarItem(item)?.EditorForm
     End Function
 
     Public Function FormForEditor(ByVal editor As SubClass_MyBase) As XtraForm
-        Dim specs As Class_FileSpecs = SpecsForEditor(editor)
-        If specs Is Nothing Then Return Nothing
-        Return specs.EditorForm
+        Return SpecsForEditor(editor)?.EditorForm
     End Function
 
     Public Function NavBarItemForEditor(ByVal editor As SubClass_MyBase) As NavBarItem
-        Dim specs As Class_FileSpecs = SpecsForEditor(editor)
-        If specs Is Nothing Then Return Nothing
-        Return specs.NavBarItem
+        Return SpecsForEditor(editor)?.NavBarItem
     End Function
 
     ''' <summary>
