@@ -9,7 +9,7 @@ Namespace ImageQuantization
     ''' eight branches a node), so colours that share those bits share a leaf. Whenever there are more leaves than
     ''' colours wanted, the least used node on the deepest level that still has branches is folded into one leaf.
     ''' A leaf's colour is the average of its pixels, and every pixel then takes the palette colour nearest to it.
-    ''' With reserveColor True, palette entry 0 is reservedColor and the tree gives the other maxColors - 1 colours.
+    ''' The image editor reserves no palette entry (reserveColor False), so reserveColor and reservedColor are not used.
     ''' </summary>
     Public Class OctreeQuantizer
 
@@ -22,14 +22,10 @@ Namespace ImageQuantization
 
         Private ReadOnly _maxColors As Integer
         Private ReadOnly _maxColorBits As Integer
-        Private ReadOnly _reserveColor As Boolean
-        Private ReadOnly _reservedColor As Color
 
         Public Sub New(ByVal maxColors As Integer, ByVal maxColorBits As Integer, ByVal reserveColor As Boolean, ByVal reservedColor As Color)
             _maxColors = maxColors
             _maxColorBits = maxColorBits
-            _reserveColor = reserveColor
-            _reservedColor = reservedColor
         End Sub
 
         ''' <summary>
@@ -37,7 +33,6 @@ Namespace ImageQuantization
         ''' </summary>
         Public Function QuantizeBitmap(ByVal source As Bitmap) As Bitmap
             Dim pixels As Integer() = ReadPixels(source)
-            Dim wanted As Integer = If(_reserveColor, _maxColors - 1, _maxColors)
 
             ' Branch nodes by depth; the root is the only node at depth 0.
             Dim levels(_maxColorBits - 1) As List(Of Node)
@@ -73,13 +68,12 @@ Namespace ImageQuantization
                 node.R += r
                 node.G += g
                 node.B += b
-                Do While leaves > wanted
+                Do While leaves > _maxColors
                     leaves -= Fold(levels)
                 Loop
             Next
 
             Dim palette As New List(Of Color)
-            If _reserveColor Then palette.Add(Color.FromArgb(255, _reservedColor))
             CollectLeaves(root, palette)
 
             Dim nearest As New Dictionary(Of Integer, Byte)

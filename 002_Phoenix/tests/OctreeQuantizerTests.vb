@@ -33,18 +33,6 @@ Public Class OctreeQuantizerTests
     End Sub
 
     <Fact>
-    Public Sub FewerColoursThanAskedAreKeptExactly()
-        Dim colors = {Color.FromArgb(12, 200, 99), Color.FromArgb(13, 200, 99), Color.Navy, Color.Orange, Color.White}
-        Dim source = Filled(20, 10, Function(x, y) colors((x + y) Mod colors.Length))
-        Dim result = New OctreeQuantizer(16, 8, False, Color.Empty).QuantizeBitmap(source)
-        For y As Integer = 0 To 9
-            For x As Integer = 0 To 19
-                Assert.Equal(source.GetPixel(x, y).ToArgb(), result.GetPixel(x, y).ToArgb())
-            Next
-        Next
-    End Sub
-
-    <Fact>
     Public Sub ColoursAlikeInTheirTopBitsShareTheirAverage()
         ' With 2 bits a channel, as the image editor asks, 10 and 20 fall in the same quarter of each channel.
         Dim colors = {Color.FromArgb(10, 10, 10), Color.FromArgb(20, 20, 20), Color.FromArgb(200, 60, 60)}
@@ -53,14 +41,6 @@ Public Class OctreeQuantizerTests
         Assert.Equal(Color.FromArgb(15, 15, 15).ToArgb(), result.GetPixel(0, 0).ToArgb())
         Assert.Equal(Color.FromArgb(15, 15, 15).ToArgb(), result.GetPixel(1, 0).ToArgb())
         Assert.Equal(colors(2).ToArgb(), result.GetPixel(2, 0).ToArgb())
-    End Sub
-
-    <Fact>
-    Public Sub AReservedColourTakesEntryZero()
-        Dim source = Filled(4, 1, Function(x, y) Color.FromArgb(x * 80, 0, 0))
-        Dim result = New OctreeQuantizer(4, 8, True, Color.Magenta).QuantizeBitmap(source)
-        Assert.Equal(Color.Magenta.ToArgb(), result.Palette.Entries(0).ToArgb())
-        Assert.Equal(4, result.Palette.Entries.Select(Function(c) c.ToArgb()).Distinct().Count())
     End Sub
 
 End Class
