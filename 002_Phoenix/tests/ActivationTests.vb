@@ -1,6 +1,5 @@
 Imports System.Net
 Imports System.Net.Sockets
-Imports System.Reflection
 Imports DevExpress.XtraBars
 
 ''' <summary>
@@ -25,7 +24,7 @@ Public Class ActivationTests
                                      fill(dialog)
                                      dialog.Close()
                                  End Sub
-        GetType(BarItem).GetMethod("PerformClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Phoenix.My.Forms.Main.appmenu_ActivateSoftware, {Nothing})
+        Click(Phoenix.My.Forms.Main.appmenu_ActivateSoftware)
     End Sub
 
     <Theory>

@@ -5,17 +5,7 @@ Imports DevExpress.XtraEditors
 ''' edited through the character list and the glyph's pixel buttons.
 ''' </summary>
 Public Class BitmapFontTests
-    Implements IDisposable
-
-    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-
-    Public Sub New()
-        Directory.CreateDirectory(dir)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(dir, True)
-    End Sub
+    Inherits TempFolderTests
 
     Private Shared Function NewEditor() As SuperClass_BitmapFont
         Return New SuperClass_BitmapFont(New Class_FileSpecs With {.ClassName = "BitmapFont"})

@@ -1,23 +1,11 @@
-Imports System.Reflection
 Imports System.Text
-Imports DevExpress.XtraBars
 
 ''' <summary>
-''' The source, text, hex, HTML and browser editors as Main.CreateEditorBySpecs makes them: a file
+''' The source, text, hex and HTML editors as Main.CreateEditorBySpecs makes them: a file
 ''' is loaded, changed as the user would, saved and read back from disk.
 ''' </summary>
 Public Class EditorTests
-    Implements IDisposable
-
-    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-
-    Public Sub New()
-        Directory.CreateDirectory(dir)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(dir, True)
-    End Sub
+    Inherits TempFolderTests
 
     Private Function Open(ByVal classname As String, ByVal name As String, ByVal contents As Byte(), Optional ByVal builder As String = "") As SubClass_MyBase
         Dim file As String = Path.Combine(dir, name)
@@ -31,10 +19,6 @@ Public Class EditorTests
     Private Shared Function View(ByVal edit As QWhale.Editor.SyntaxEdit) As TextBox
         Return CType(CType(edit.Controls(0), SplitContainer).Panel1.Controls(0), TextBox)
     End Function
-
-    Private Shared Sub Click(ByVal item As BarItem)
-        GetType(BarItem).GetMethod("PerformClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(item, New Object() {Nothing})
-    End Sub
 
     <Theory>
     <InlineData("SourceCode", vbCrLf)>

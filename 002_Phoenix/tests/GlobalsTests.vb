@@ -3,18 +3,15 @@
 ''' editor, form and Components item.
 ''' </summary>
 Public Class GlobalsTests
-    Implements IDisposable
-
-    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+    Inherits TempFolderTests
 
     Public Sub New()
-        Directory.CreateDirectory(dir)
         Window.Activate()
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         Run("CloseSolution")
-        Directory.Delete(dir, True)
+        MyBase.Dispose()
     End Sub
 
     <Fact>

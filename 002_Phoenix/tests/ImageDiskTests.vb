@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Atalasoft.Imaging.WinControls
 
 ''' <summary>
@@ -6,22 +5,7 @@ Imports Atalasoft.Imaging.WinControls
 ''' SuperClass_VirtualDisk), driven through their ribbon items and controls.
 ''' </summary>
 Public Class ImageDiskTests
-    Implements IDisposable
-
-    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-
-    Public Sub New()
-        Directory.CreateDirectory(dir)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(dir, True)
-    End Sub
-
-    ' What a click on the ribbon item does.
-    Private Shared Sub Click(ByVal item As DevExpress.XtraBars.BarItem)
-        item.GetType().GetMethod("PerformClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(item, New Object() {Nothing})
-    End Sub
+    Inherits TempFolderTests
 
     Private Function Picture(ByVal w As Integer, ByVal h As Integer) As String
         Dim file As String = Path.Combine(dir, "pic.png")

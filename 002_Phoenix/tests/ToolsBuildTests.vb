@@ -1,31 +1,21 @@
 Imports System.Collections.Specialized
-Imports System.Reflection
 
 ''' <summary>
 ''' The toolbox and Go as the main window runs them: tools kept by Dialog_Tools, the build command
 ''' filled from a tool, and a project built with real programs into a disk image by imgtool.
 ''' </summary>
 Public Class ToolsBuildTests
-    Implements IDisposable
-
-    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+    Inherits TempFolderTests
 
     Public Sub New()
-        Directory.CreateDirectory(dir)
+        Window.Activate()
         Globals.Tools.Clear()
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         Globals.Tools.Clear()
         Globals.Project = New class_Project
-        Directory.Delete(dir, True)
-    End Sub
-
-    ''' <summary>
-    ''' Runs one of the main window's own (private) handlers, as its menu item would.
-    ''' </summary>
-    Private Shared Sub RunMain(ByVal name As String, ParamArray args() As Object)
-        GetType(Main).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Global.Phoenix.My.Forms.Main, args)
+        MyBase.Dispose()
     End Sub
 
     Private Function NewProject(ByVal ParamArray specs() As Class_FileSpecs) As class_Project
@@ -43,7 +33,7 @@ Public Class ToolsBuildTests
     <Fact>
     Public Sub BuildCommandFillsPlaceholders()
         Dim functions As New StringCollection From {"1::Verbose::-v::True", "2::Listing::-l::False"}
-        Dim command As String = Global.Phoenix.My.Forms.Main.UnAliasSyntax("{auto} {switches} -o ""{out}"" ""{in}"" -I{toolsfolder}", "/p/a.c", "/p/Output/a.obj", "-O2", functions)
+        Dim command As String = Window.UnAliasSyntax("{auto} {switches} -o ""{out}"" ""{in}"" -I{toolsfolder}", "/p/a.c", "/p/Output/a.obj", "-O2", functions)
         Assert.Equal("-v -O2 -o ""/p/Output/a.obj"" ""/p/a.c"" -I" & Globals.ToolsFolder, command)
     End Sub
 
@@ -69,12 +59,12 @@ Public Class ToolsBuildTests
     Public Sub GalleryListsTheToolsAndADraggedItemMoves()
         Globals.Tools.Add(New class_Tool("shell", "/bin/sh", ""))
         Globals.Tools.Add(New class_Tool("copy", "/bin/cp", ""))
-        RunMain("ToolGalleryLoad")
-        Dim gallery As DevExpress.XtraBars.Ribbon.GalleryControl = Global.Phoenix.My.Forms.Main.GalleryControl_Toolbox
+        Run("ToolGalleryLoad")
+        Dim gallery As DevExpress.XtraBars.Ribbon.GalleryControl = Window.GalleryControl_Toolbox
         Dim items = gallery.Gallery.Groups(0).Items
         Assert.Equal({"shell", "copy"}, items.Select(Function(i) i.Caption))
         Assert.NotNull(items(0).Image)
-        RunMain("galleryControl2_DragDrop", gallery, New DragEventArgs(New DataObject(items(0)), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
+        Run("galleryControl2_DragDrop", gallery, New DragEventArgs(New DataObject(items(0)), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
         Assert.Equal({"copy", "shell"}, gallery.Gallery.Groups(0).Items.Select(Function(i) i.Caption))
     End Sub
 
@@ -87,7 +77,7 @@ Public Class ToolsBuildTests
         Globals.Tools.Add(New class_Tool("ts", "ts/touch", ""))
         NewProject().ProjectMeta.Title = "Sprites"
         Dim tsp As String = Path.Combine(Globals.Project.SolutionFolder, "Sprites")
-        RunMain("_SpriteEditor", Nothing, Nothing)
+        Run("_SpriteEditor", Nothing, Nothing)
         Assert.Equal("tiles", File.ReadAllText(tsp & ".tsp"))
         Assert.True(File.Exists(tsp))
         Directory.Delete(folder, True)
@@ -102,8 +92,8 @@ Public Class ToolsBuildTests
         text.DocPath = SourceFile("b.txt", "b")
         disk.DocPath = SourceFile("d.dsk", "")
         File.Delete(Path.Combine(Globals.Project.SolutionFolder, "order.log"))
-        RunMain("_GoRun", Nothing, Nothing)
-        Dim readout As String = Global.Phoenix.My.Forms.Main.Readout.Text
+        Run("_GoRun", Nothing, Nothing)
+        Dim readout As String = Window.Readout.Text
         Assert.True(readout.IndexOf("'" & disk.DocPath & "'") < readout.IndexOf("'" & text.DocPath & "'"))
         Dim alphaOut As String = Path.Combine(Globals.Project.OutputFolder, "b.obj")
         Assert.Equal({text.DocPath, alphaOut}, File.ReadAllLines(Path.Combine(Globals.Project.SolutionFolder, "order.log")))
@@ -119,12 +109,12 @@ Public Class ToolsBuildTests
         disk.DocPath = Path.Combine(Globals.Project.SolutionFolder, "game.dsk")
         Assert.True(New SuperClass_VirtualDisk(disk) With {.DocPath = disk.DocPath}.Save())
         text.DocPath = SourceFile("hello.txt", "HELLO WORLD")
-        RunMain("_GoRun", Nothing, Nothing)
+        Run("_GoRun", Nothing, Nothing)
         Assert.Equal("HELLO WORLD", File.ReadAllText(Path.Combine(Globals.Project.OutputFolder, "HELLO.BIN")))
         Dim image As String = Path.Combine(Globals.Project.ProductFolder, "game.dsk")
         Dim listing As New class_IntegratedProcess With {.Program = "imgtool", .Args = "dir coco_jvc_rsdos """ & image & """"}
-        Global.Phoenix.My.Forms.Main.Readout.Clear()
+        Window.Readout.Clear()
         listing.Launch()
-        Assert.Contains("HELLO.BIN", Global.Phoenix.My.Forms.Main.Readout.Text)
+        Assert.Contains("HELLO.BIN", Window.Readout.Text)
     End Sub
 End Class
