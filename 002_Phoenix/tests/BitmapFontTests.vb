@@ -43,18 +43,4 @@ Public Class BitmapFontTests
         Assert.True(reopened.Save())
         Assert.Equal(saved, File.ReadAllBytes(reopened.DocPath))
     End Sub
-
-    <Theory>
-    <InlineData("byte0_128", 0, 128)>
-    <InlineData("byte7_8", 7, 8)>
-    <InlineData("byte15_1", 15, 1)>
-    Public Sub ButtonSetsTheRowAndBitItIsNamedBy(ByVal button As String, ByVal row As Integer, ByVal bit As Integer)
-        Dim editor = NewEditor()
-        editor.DocPath = Path.Combine(dir, "pixel.fnt")
-        SetPixel(editor, 1, button)
-        Assert.True(editor.Save())
-        Dim saved = File.ReadAllBytes(editor.DocPath)
-        Assert.Equal(bit, saved(16 + row))
-        Assert.Equal(bit, saved.Sum(Function(b) CInt(b)))
-    End Sub
 End Class

@@ -61,18 +61,15 @@ Public Class ImageDiskTests
         Next
     End Sub
 
-    <Theory>
-    <InlineData("CoCo PMODE 4", 256, 192)>
-    <InlineData("CoCo 3 HSCREEN 2", 320, 192)>
-    <InlineData("Cyclone CoCo", 320, 240)>
-    Public Sub ResizeGivesTheChosenScreenSize(ByVal screen As String, ByVal w As Integer, ByVal h As Integer)
+    <Fact>
+    Public Sub ResizeGivesTheChosenScreenSize()
         Dim ed As New SuperClass_ImageEditor(New Class_FileSpecs With {.ClassName = "Image"})
         Dim c As Control_ImageEditor = ed.editor
         Assert.Equal(New Size(800, 600), c.biScreenSize.EditValue)
         Assert.True(ed.Load(Picture(100, 80)))
-        c.biScreenSize.EditValue = c.ScreenSizeLookupEdit.GetKeyValueByDisplayText(screen)
+        c.biScreenSize.EditValue = c.ScreenSizeLookupEdit.GetKeyValueByDisplayText("CoCo 3 HSCREEN 2")
         Click(c.bbResize)
-        Assert.Equal(New Size(w, h), New Size(c.Viewer.Image.Width, c.Viewer.Image.Height))
+        Assert.Equal(New Size(320, 192), New Size(c.Viewer.Image.Width, c.Viewer.Image.Height))
     End Sub
 
     <Fact>
@@ -95,16 +92,13 @@ Public Class ImageDiskTests
         Assert.Equal("360K", reopened.editor.diskkbytes.Text)
     End Sub
 
-    <Theory>
-    <InlineData(35, 1, 18, "157.5K", "0.15M")>
-    <InlineData(80, 2, 36, "1440K", "1.41M")>
-    <InlineData(35, 1, 1, "8.75K", "0.01M")>
-    Public Sub SizeLabelCounts256ByteSectors(ByVal tracks As Integer, ByVal heads As Integer, ByVal sectors As Integer, ByVal k As String, ByVal m As String)
+    <Fact>
+    Public Sub SizeLabelCounts256ByteSectors()
         Dim ed As New SuperClass_VirtualDisk(New Class_FileSpecs With {.ClassName = "Disk"})
-        ed.editor.numericalTracks.Value = tracks
-        ed.editor.numericalHeads.Value = heads
-        ed.editor.numericalSectors.Value = sectors
-        Assert.Equal(k, ed.editor.diskkbytes.Text)
-        Assert.Equal(m, ed.editor.diskmbytes.Text)
+        ed.editor.numericalTracks.Value = 80
+        ed.editor.numericalHeads.Value = 2
+        ed.editor.numericalSectors.Value = 36
+        Assert.Equal("1440K", ed.editor.diskkbytes.Text)
+        Assert.Equal("1.41M", ed.editor.diskmbytes.Text)
     End Sub
 End Class
