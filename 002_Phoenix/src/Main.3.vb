@@ -271,6 +271,7 @@ Partial Public Class Main
     Private Sub PopulatePanelLayoutGallery()
         PanelLayoutThumbnails.Clear()
         PanelLayoutHoverImages.Clear()
+        RibbonGallery_Layouts.Gallery.DestroyItems()
 
         RibbonGallery_Layouts.Gallery.Images = PanelLayoutThumbnails
         RibbonGallery_Layouts.Gallery.HoverImages = PanelLayoutHoverImages
@@ -292,7 +293,8 @@ Partial Public Class Main
                     PanelLayoutHoverImages.AddImage(i)
 
                 Catch ex As Exception
-
+                    ' An empty slot gets a blank image, so the slots after it keep their image indexes.
+                    PanelLayoutThumbnails.AddImage(New Bitmap(1, 1)) : PanelLayoutHoverImages.AddImage(New Bitmap(1, 1))
                 End Try
 
                 RibbonGallery_Layouts.Gallery.Groups(0).Items.Add(item)
