@@ -78,6 +78,21 @@ Friend Module MainWindow
         Throw New ArgumentException(group)
     End Function
 
+    ''' <summary>Edits a property in a property grid as its user does: the value is set and the grid reports the change.</summary>
+    Friend Sub EditInGrid(ByVal grid As PropertyGrid, ByVal name As String, ByVal value As Object)
+        Dim root As GridItem = grid.SelectedGridItem
+        While root.Parent IsNot Nothing : root = root.Parent : End While
+        Dim item As GridItem = Nothing
+        Dim look As Action(Of GridItem) = Sub(g)
+                                              If g.PropertyDescriptor IsNot Nothing AndAlso g.PropertyDescriptor.Name = name Then item = g
+                                              For Each c As GridItem In g.GridItems : look(c) : Next
+                                          End Sub
+        look(root)
+        Dim old As Object = item.Value
+        item.PropertyDescriptor.SetValue(grid.SelectedObject, value)
+        Raise(grid, "OnPropertyValueChanged", New PropertyValueChangedEventArgs(item, old))
+    End Sub
+
     ''' <summary>A new project made with the application menu's New Project and its dialog.</summary>
     Friend Function NewProject(ByVal title As String) As class_Project
         Answering(Sub(f)
@@ -278,5 +293,67 @@ Public Class ProjectTests
         Window.Readout.AppendText("build output")
         Window.popupmenu_ClearReadoutWindow.PerformClick()
         Assert.Equal("", Window.Readout.Text)
+    End Sub
+
+    <Fact>
+    Public Sub PropertyEditsAreSavedWithTheProjectAndABuilderBringsItsFunctions()
+        Dim p = NewProject("Props")
+        Dim tool As New class_Tool("asm6809", "/bin/echo", "")
+        tool.Functions.Add("1::Listing::-l::True")
+        Globals.Tools.Add(tool)
+        AddExisting("SourceCode", Sample("props.asm", " rts"))
+        EditInGrid(Window.props_Project, "Company", "Acme")
+        EditInGrid(Window.fileprop, "Builder", "asm6809")
+        EditInGrid(Window.fileprop, "ObjectBuilder", "asm6809")
+        Globals.Tools.ToolBox.Remove(tool)
+
+        Run("OpenSolution", p.SolutionContainerPath)
+        Dim specs As Class_FileSpecs = Globals.Project.FileSpecs(0)
+        Assert.Equal("Acme", Globals.Project.ProjectMeta.Company)
+        Assert.Equal({"asm6809", "asm6809"}, {specs.Builder, specs.ObjectBuilder})
+        Assert.Equal({"1::Listing::-l::True"}, specs.Functions.Cast(Of String))
+        Assert.Equal({"1::Listing::-l::True"}, specs.ObjectFunctions.Cast(Of String))
+    End Sub
+
+    <Fact>
+    Public Sub TabPopupSavesSavesAsBuildsAndPrintsTheActiveEditor()
+        Dim p = NewProject("Tabs")
+        Dim specs = AddExisting("SourceCode", Sample("tab.asm", " nop"))
+        Click(Window.tidybar_SelectAll)
+        Click(Window.tidybar_Delete)
+        Window.tabpopup_Save.PerformClick()
+        Assert.Equal("", File.ReadAllText(specs.DocPath).Trim())
+
+        Dim renamed = Path.Combine(p.SolutionFolder, "renamed.asm")
+        PickingFile(renamed, Sub() Window.tabpopup_SaveAs.PerformClick())
+        Assert.True(File.Exists(renamed))
+        Assert.Equal({renamed, "renamed.asm"}, {specs.DocPath, specs.NavBarItem.Caption})
+
+        Dim tool As New class_Tool("echo", "/bin/echo", "built {in}")
+        Globals.Tools.Add(tool)
+        specs.EditorForm.Tag.Builder = "echo"
+        specs.EditorForm.Tag.Action = "Build"
+        Window.tabpopup_BuildThis.PerformClick()
+        Globals.Tools.ToolBox.Remove(tool)
+        Assert.Contains("built " & renamed, Window.Readout.Text)
+
+        Dim shown As New List(Of String)
+        For Each print As Action In New Action() {Sub() Window.tabpopup_Print.PerformClick(), Sub() Click(Window.BarButtonItem13)}
+            Answering(Sub(f)
+                          shown.Add(f.Text)
+                          f.Close()
+                      End Sub, print)
+        Next
+        Assert.Equal({"Print", "Print"}, shown)
+    End Sub
+
+    <Fact>
+    Public Sub OpenProjectFromTheApplicationMenuOpensThePickedFile()
+        NewProject("Picked")
+        Run("CloseSolution")
+        Dim phx = Path.Combine(Globals.ProjectsFolder, "Picked", "Picked.phx")
+        PickingFile(phx, Sub() Click(Window.appmenu_OpenProject))
+        Assert.Equal("Picked", Globals.Project.ProjectMeta.Title)
+        Assert.Equal(phx, Globals.Project.SolutionContainerPath)
     End Sub
 End Class
