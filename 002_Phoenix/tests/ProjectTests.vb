@@ -356,4 +356,18 @@ Public Class ProjectTests
         Assert.Equal("Picked", Globals.Project.ProjectMeta.Title)
         Assert.Equal(phx, Globals.Project.SolutionContainerPath)
     End Sub
+
+    <Fact>
+    Public Sub NewBitmapFontKeepsItsPixelsWhenTheProjectIsReopened()
+        Dim p = NewProject("Font")
+        PickingFile(Path.Combine(p.SolutionFolder, "glyphs.fnt"), Sub() Window.NewFont())
+        Dim pixel = Function(ed As SubClass_MyBase) As DevExpress.XtraEditors.CheckButton
+                        CType(ed.Control.Controls.Find("CharacterList", True)(0), ListBox).SelectedIndex = 65
+                        Return ed.Control.Controls.Find("byte3_16", True)(0)
+                    End Function
+        pixel(GetActiveEditor()).Checked = True
+        Run("OpenSolution", p.SolutionContainerPath)
+        Assert.True(pixel(Globals.Project.FileSpecs(0).EditorForm.Tag).Checked)
+        Assert.Equal(16, File.ReadAllBytes(Path.Combine(p.SolutionFolder, "glyphs.fnt"))(65 * 16 + 3))
+    End Sub
 End Class
