@@ -20,6 +20,7 @@ Friend Module MainWindow
         Get
             If Not guard.Enabled Then
                 AddHandler guard.Tick, AddressOf Dismiss
+                AddHandler AppDomain.CurrentDomain.ProcessExit, AddressOf CloseWindows
                 guard.Start()
                 Global.Phoenix.My.MyProject.Forms.Main.Show()
                 Messages.Clear()
@@ -27,6 +28,16 @@ Friend Module MainWindow
             Return Global.Phoenix.My.MyProject.Forms.Main
         End Get
     End Property
+
+    ''' <summary>
+    ''' Mono finalizes the windows still open when the process ends, after its X connection is gone,
+    ''' and a control's finalizer then fails the run: they are closed while it is still there.
+    ''' </summary>
+    Private Sub CloseWindows(ByVal sender As Object, ByVal e As EventArgs)
+        guard.Dispose()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList() : f.Dispose() : Next
+        GC.Collect() : GC.WaitForPendingFinalizers()
+    End Sub
 
     Private Sub Dismiss(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
