@@ -17,7 +17,7 @@ for dll in 001_AudioSoundEditor/tests/bin/Release/net48/AudioSoundEditor.Tests.d
   # without results is run once more.
   for try in 1 2; do
     rm -f "$xml"
-    XDG_CONFIG_HOME="$(mktemp -d)" timeout 900 xvfb-run -a mono "$bin/xunit.console.exe" "$dll" -noshadow -noappdomain -parallel none -xml "$xml" || true
+    XDG_CONFIG_HOME="$(mktemp -d)" xvfb-run -a timeout -k 10 900 mono "$bin/xunit.console.exe" "$dll" -noshadow -noappdomain -parallel none -xml "$xml" || true
     [ -s "$xml" ] && break
   done
   [ -s "$xml" ] || { echo "$dll: the run ended without results"; exit 1; }
