@@ -210,18 +210,19 @@ namespace AudioSoundEditor.Tests
         {
             using (Editor ed = new Editor())
             {
-                ed.Control.LoadSound(ed.Wav("a.wav", 1000, new[] { Editor.Const(100, 1), Editor.Const(100, 2) }, "Song"));
+                ed.Control.LoadSound(ed.Wav("a.wav", 2000, new[] { Editor.Const(201, 1), Editor.Const(201, 2) }, "Song")); // 100.5 ms
                 Assert.Equal(enumErrorCodes.ERR_NOERROR, ed.Control.ExportToFileWithTags(0, 0, 0, 0, 0, ed.File("tags.wav")));
+                Assert.Equal(402, Editor.Samples(ed.File("tags.wav")).Length);
                 ed.Control.LoadSound(ed.File("tags.wav"));
                 Assert.Equal("INAM=Song", ed.Control.GetFileInfo(enumEditorSoundInfo.SOUND_INFO_TAGS));
                 ed.Control.ExportChannelsToFile(1, false, 0, 50, ed.File("right.wav"));
-                Assert.Equal(Editor.Const(50, 2), Editor.Samples(ed.File("right.wav")));
+                Assert.Equal(Editor.Const(100, 2), Editor.Samples(ed.File("right.wav")));
                 ed.Control.ExportAndSplitStereoChannelsToFile(0, 100, ed.File("l.wav"), ed.File("r.wav"));
-                Assert.Equal(Editor.Const(100, 1), Editor.Samples(ed.File("l.wav")));
+                Assert.Equal(Editor.Const(200, 1), Editor.Samples(ed.File("l.wav")));
                 ed.Control.EncodeFormats.FormatToUse = enumSaveFormats.SAVE_RAW;
                 ed.Control.EncodeFormats.RAW.EncodeMode = enumRAWEncodeModes.RAW_ENCODE_PCM_U8;
                 ed.Control.ExportToFile(0, 1, 0, 0, 0, ed.File("mono.raw"));
-                Assert.Equal(Enumerable.Repeat((byte)128, 100), File.ReadAllBytes(ed.File("mono.raw")));
+                Assert.Equal(Enumerable.Repeat((byte)128, 201), File.ReadAllBytes(ed.File("mono.raw")));
             }
         }
 

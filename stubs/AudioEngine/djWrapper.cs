@@ -620,13 +620,14 @@ namespace JalteBex
             Sound s = Loaded(nEditor, out nError);
             if (s == null)
                 return nError;
+            int nTo = nEndPosition <= 0 ? s.Length : s.ToSamples(nEndPosition);
             if (nEndPosition <= 0)
                 nEndPosition = s.DurationMs;
             if (nStartPosition < 0 || nEndPosition <= nStartPosition || nEndPosition > s.DurationMs)
                 return Fail(enumErrorCodes.ERR_INVALID_PARAMETER);
             Editor e = Ed(nEditor);
             Post(e, DjMessages.UM_SOUND_EXPORT_STARTED, 0, 0);
-            short nResult = write(e, s, s.ToSamples(nStartPosition), s.ToSamples(nEndPosition));
+            short nResult = write(e, s, s.ToSamples(nStartPosition), nTo);
             Post(e, DjMessages.UM_SOUND_EXPORT_DONE, 0, nResult);
             return nResult;
         }
