@@ -289,6 +289,22 @@ Public Class ProjectTests
     End Sub
 
     <Fact>
+    Public Sub QuickAccessItemsPastTheWindowsEdgeRunFromTheOverflow()
+        NewProject("Overflow")
+        Dim specs = AddExisting("Text", Sample("cut.txt", "some text"))
+        Click(Window.tidybar_SelectAll)
+        Click(Window.tidybar_Delete)
+        Dim header As ToolStrip = Window.RibbonControl_Main.Controls.OfType(Of ToolStrip).First()
+        Dim saveAll = header.Items.Cast(Of ToolStripItem).First(Function(i) i.Text = Window.tidybar_SaveAll.Caption)
+        Assert.True(header.OverflowButton.Visible)
+        Assert.Equal(ToolStripItemPlacement.Overflow, saveAll.Placement)
+        Assert.Equal(ToolStripItemPlacement.Overflow, header.Items.Cast(Of ToolStripItem).First(Function(i) i.Text = Window.tidybar_Go.Caption).Placement)
+        header.OverflowButton.ShowDropDown()
+        saveAll.PerformClick()
+        Assert.Equal("", File.ReadAllText(specs.DocPath).Trim())
+    End Sub
+
+    <Fact>
     Public Sub QuickAccessEditButtonsActOnTheActiveEditorAndReadoutPopupClears()
         NewProject("Editing")
         Dim specs = AddExisting("Text", Sample("edit.txt", "some text"))

@@ -129,7 +129,7 @@ namespace DevExpress.XtraBars.Ribbon
         internal const int GroupHeight = 72;
         const int CaptionHeight = 18;
 
-        readonly ToolStrip header = new ToolStrip { GripStyle = ToolStripGripStyle.Hidden, Dock = DockStyle.Top, CanOverflow = false };
+        readonly ToolStrip header = new ToolStrip { GripStyle = ToolStripGripStyle.Hidden, Dock = DockStyle.Top };
         readonly FlowLayoutPanel body = new FlowLayoutPanel { Dock = DockStyle.Fill, WrapContents = false, AutoScroll = true };
         RibbonPage selectedPage;
         bool minimized, pending;
