@@ -152,8 +152,12 @@ Partial Public Class Main
 
     Private Sub RestoreDefaultTools()
         Try
-            ' Overwrite is True, so any edited tools file is replaced by the backup.
+            ' Overwrite is True, so any edited tools file is replaced by the backup. Its tools then
+            ' replace the .tool files, which are what the start loads.
             IO.File.Copy(Globals.ToolsFileBackup, Globals.ToolsFile, True)
+            For Each f As String In IO.Directory.GetFiles(Globals.ToolsFolder, "*.tool", IO.SearchOption.AllDirectories) : IO.File.Delete(f) : Next
+            Globals.Tools.ToolBox = LoadSerializedObject(Globals.ToolsFile)
+            Globals.Tools.Save()
         Catch ex As Exception
         End Try
     End Sub

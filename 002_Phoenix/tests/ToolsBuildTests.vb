@@ -56,6 +56,17 @@ Public Class ToolsBuildTests
     End Sub
 
     <Fact>
+    Public Sub ResetToolsLeavesOnlyTheShippedTools()
+        Globals.Tools.Add(New class_Tool("one", "/bin/sh", ""))
+        Globals.Tools.Add(New class_Tool("two", "sub/two", ""))
+        Globals.Tools.Save()
+        Run("RestoreDefaultTools")
+        Globals.Tools.LoadTools()
+        Dim shipped As ArrayList = LoadSerializedObject(Globals.ToolsFileBackup)
+        Assert.Equal(shipped.Cast(Of class_Tool).Select(Function(t) t.Nickname), Globals.Tools.ToolBox.Cast(Of class_Tool).Select(Function(t) t.Nickname))
+    End Sub
+
+    <Fact>
     Public Sub GalleryListsTheToolsAndADraggedItemMoves()
         Globals.Tools.Add(New class_Tool("shell", "/bin/sh", ""))
         Globals.Tools.Add(New class_Tool("copy", "/bin/cp", ""))
