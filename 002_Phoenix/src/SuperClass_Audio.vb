@@ -238,18 +238,20 @@ Public Class SuperClass_Audio
 #Region " Save "
 
     ''' <summary>
-    ''' Clears the changed flag and returns True on every call, whatever happens inside the Try.
+    ''' Writes the sound to DocPath through the control's export (WAV, as EncodeFormats starts),
+    ''' clears the changed flag and returns whether the file was written.
     ''' </summary>
     Public Overrides Function Save() As Boolean
+        Dim written As Boolean = False
         Try
-
+            written = editor.AudioSoundEditor1.ExportToFile(0, 0, 0, 0, 0, DocPath) = AudioSoundEditor.enumErrorCodes.ERR_NOERROR
         Catch ex As Exception
 
         End Try
 
         DocChanged = False
 
-        Return True
+        Return written
 
     End Function
 

@@ -56,4 +56,21 @@ Public Class AudioTests
         Assert.Equal(0, sound.GetPlaybackPosition())
     End Sub
 
+    <Fact>
+    Public Sub SaveAsAndSaveFromMainWriteTheSound()
+        Window.Activate()
+        Dim p = NewProject("Sounds")
+        AddExisting("Audio", wav)
+        Dim saved As String = Path.Combine(p.SolutionFolder, "saved.wav")
+        PickingFile(saved, Sub() Window.tabpopup_SaveAs.PerformClick())
+        Assert.Equal(File.ReadAllBytes(wav), File.ReadAllBytes(saved))
+        Click(Window.tidybar_SaveAll)
+        Run("OpenSolution", p.SolutionContainerPath)
+        Assert.Equal(saved, Globals.Project.FileSpecs(0).DocPath)
+        File.Delete(saved)
+        Click(Window.tidybar_Save)
+        Assert.Equal(File.ReadAllBytes(wav), File.ReadAllBytes(saved))
+        Run("CloseSolution")
+    End Sub
+
 End Class
