@@ -19,7 +19,7 @@ Partial Class Control_WebBrowser
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.browser = New System.Windows.Forms.WebBrowser
+        Me.browser = New Stubs.Browser.WebBrowser
         Me.RibbonControl1 = New DevExpress.XtraBars.Ribbon.RibbonControl
         Me.RibbonPage1 = New DevExpress.XtraBars.Ribbon.RibbonPage
         Me.RepositoryItemTextEdit1 = New DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
@@ -76,6 +76,6 @@ Partial Class Control_WebBrowser
     Friend WithEvents RibbonControl1 As DevExpress.XtraBars.Ribbon.RibbonControl
     Friend WithEvents RibbonPage1 As DevExpress.XtraBars.Ribbon.RibbonPage
     Friend WithEvents RepositoryItemTextEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
-    Public WithEvents browser As System.Windows.Forms.WebBrowser
+    Public WithEvents browser As Stubs.Browser.WebBrowser
 
 End Class

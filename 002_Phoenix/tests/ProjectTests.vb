@@ -209,11 +209,48 @@ Public Class ProjectTests
         Assert.False(File.Exists(Path.Combine(outside, "escaped.txt")))
     End Sub
 
+    ''' <summary>Pumps the window's messages until done (the browser fetches its pages off the UI thread), for ten seconds at most.</summary>
+    Private Shared Function WaitFor(ByVal done As Func(Of Boolean)) As Boolean
+        Dim limit = Now.AddSeconds(10)
+        While Not done() AndAlso Now < limit
+            Application.DoEvents() : Threading.Thread.Sleep(10)
+        End While
+        Return done()
+    End Function
+
+    ''' <summary>Clicks the browser tab's page on the given words, as its user does.</summary>
+    Private Shared Sub ClickOn(ByVal browser As Stubs.Browser.WebBrowser, ByVal words As String)
+        Dim at = browser.GetPositionFromCharIndex(browser.Text.IndexOf(words) + 1)
+        Raise(browser, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, at.X + 1, at.Y + 1, 0))
+    End Sub
+
     <Fact>
-    Public Sub OnlineProjectIsDownloadedIntoTheProjectsFolderAndOpened()
+    Public Sub BrowserTabShowsThePageWithItsTitleFollowsLinksAndGoesBackAndForward()
+        Dim p = NewProject("Web")
+        File.WriteAllText(Path.Combine(p.SolutionFolder, "page2.html"), "<title>Second</title><p>Page two</p>")
+        Dim specs = AddExisting("WebBrowser", Sample("index.html", "<html><head><title>First</title></head><body><h1>Hello</h1><a href=""page2.html"">next</a> <a href=""gone.html"">gone</a></body></html>"))
+        Dim browser = CType(specs.EditorForm.Tag, SuperClass_WebBrowser).thecontrol.browser
+        Dim shows = Function(title As String, text As String) WaitFor(Function() specs.EditorForm.Text = title AndAlso browser.Text = text)
+        Assert.True(shows("First", "Hello" & vbLf & "next gone"))
+        ClickOn(browser, "next")
+        Assert.True(shows("Second", "Page two"))
+        Click(Window.tidybar_Undo)
+        Assert.True(shows("First", "Hello" & vbLf & "next gone"))
+        Click(Window.tidybar_Redo)
+        Assert.True(shows("Second", "Page two"))
+        Click(Window.tidybar_Undo)
+        Assert.True(shows("First", "Hello" & vbLf & "next gone"))
+        ClickOn(browser, "gone")
+        Assert.True(WaitFor(Function() browser.Text.StartsWith("The page can't be shown: ") AndAlso browser.Text.Contains("gone.html")))
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub PhxLinkInTheBrowserDownloadsTheProjectIntoTheProjectsFolderAndOpensIt()
         Dim source As New class_Project With {.ProjectMeta = New class_ProjectMeta With {.Title = "Online"}}
         source.FileContents.Add(New Class_FileContents With {.FileName = "hello.txt", .Base64Contents = ToBase64({72, 105})})
         SaveSerializedObject(source, Path.Combine(outside, "Online.phx"))
+        NewProject("Linking")
         Dim port As Integer = New Random().Next(20000, 40000)
         Using server As New Net.HttpListener
             server.Prefixes.Add("http://127.0.0.1:" & port & "/")
@@ -224,7 +261,10 @@ Public Class ProjectTests
                                        ctx.Response.OutputStream.Write(bytes, 0, bytes.Length)
                                        ctx.Response.Close()
                                    End Sub, Nothing)
-            Globals.GlobalEventing.LoadOnlineProjectEvent(Me, "http://127.0.0.1:" & port & "/Online.phx")
+            Dim specs = AddExisting("WebBrowser", Sample("links.html", "<a href=""http://127.0.0.1:" & port & "/Online.phx"">project</a>"))
+            Dim browser = CType(specs.EditorForm.Tag, SuperClass_WebBrowser).thecontrol.browser
+            Assert.True(WaitFor(Function() browser.Text = "project"))
+            ClickOn(browser, "project")
         End Using
         Dim folder = Path.Combine(Globals.ProjectsFolder, "Online")
         Assert.Equal(Path.Combine(folder, "Online.phx"), Globals.Project.SolutionContainerPath)
