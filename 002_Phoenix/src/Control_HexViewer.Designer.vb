@@ -22,7 +22,7 @@ Partial Class Control_HexViewer
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.hex = New System.ComponentModel.Design.ByteViewer()
+        Me.hex = New Stubs.Design.ByteViewer()
         Me.SuspendLayout()
         '
         'hex
@@ -55,5 +55,5 @@ Partial Class Control_HexViewer
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents hex As System.ComponentModel.Design.ByteViewer
+    Friend WithEvents hex As Stubs.Design.ByteViewer
 End Class

@@ -359,6 +359,19 @@ Public Class ProjectTests
     End Sub
 
     <Fact>
+    Public Sub BinaryViewerOpenedFromTheMenuSavesAsTheFilesBytes()
+        Dim p = NewProject("Viewer")
+        Dim bytes = Enumerable.Range(0, 40).Select(Function(i) CByte(i)).ToArray()
+        File.WriteAllBytes(Path.Combine(outside, "data.bin"), bytes)
+        PickingFile(Path.Combine(outside, "data.bin"), Sub() Click(Window.BarButtonItem17))
+        Assert.IsType(Of SuperClass_HexViewer)(p.FileSpecs(0).EditorForm.Tag)
+        Dim copy = Path.Combine(p.SolutionFolder, "copy.bin")
+        PickingFile(copy, Sub() Window.tabpopup_SaveAs.PerformClick())
+        Assert.Equal(bytes, File.ReadAllBytes(copy))
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
     Public Sub OpenProjectFromTheApplicationMenuOpensThePickedFile()
         NewProject("Picked")
         Run("CloseSolution")
