@@ -430,9 +430,10 @@ namespace AudioSoundEditor
 
                 m_errorLast = enumErrorCodes.ERR_NOERROR;
                 // The string is built from the whole 1024-character buffer, not only the
-                // characters the engine wrote. Trim then removes surrounding white space.
+                // characters the engine wrote. Trailing nulls are dropped, then Trim removes
+                // surrounding white space.
                 tempString = new string(strBuff);
-                return tempString.Trim();
+                return tempString.TrimEnd('\0').Trim();
             }
             else
             {
