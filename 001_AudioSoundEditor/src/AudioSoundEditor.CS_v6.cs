@@ -176,8 +176,8 @@ namespace AudioSoundEditor {
 
 		// return a enumFileTypes description about file, error case return error enums negative values
 		public enumFileTypes GetFileType() {
-			uint nType;
-			nType = this.DJ.GetFileType((short) (this.m_nEditorIndex + 2000));
+			int nType;
+			nType = (int) this.DJ.GetFileType((short) (this.m_nEditorIndex + 2000));
 			if (nType >= 0) {
 				m_errorLast = enumErrorCodes.ERR_NOERROR;
 				return (enumFileTypes) nType;

@@ -55,6 +55,8 @@ namespace AudioSoundEditor.Tests
                 Assert.Equal(enumErrorCodes.ERR_SOUND_NOT_AVAILABLE, ed.Control.ExportToFile(0, 0, 0, 0, 0, ed.File("out.wav")));
                 Assert.Equal(enumErrorCodes.ERR_UNDO_NOT_AVAILABLE, ed.Control.UndoApply());
                 Assert.False(File.Exists(ed.File("out.wav")));
+                ed.Control.GetFileType();
+                Assert.Equal(enumErrorCodes.ERR_SOUND_NOT_AVAILABLE, ed.Control.LastError);
             }
         }
 
