@@ -473,9 +473,8 @@ namespace AudioSoundEditor
         [EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)]
         public string GetFormattedTime(int nTimeInMs, bool bShowHour, bool bShowMs)
         {
-            // The engine writes into a fixed 64-character buffer. Trim removes the padding around
-            // the text, but trailing NUL characters are not whitespace and are not removed by
-            // Trim.
+            // The engine writes into a fixed 64-character buffer. The trailing NUL characters are
+            // dropped, then Trim removes the padding around the text.
             char[] wcBufferOut = new char[64];
             uint nRetval = DJ.GetFormattedTime(0, (uint)nTimeInMs, wcBufferOut, 64, bShowHour, bShowMs);
             // A return of 0 means success. Any other value is stored as the error code, and an
@@ -484,7 +483,7 @@ namespace AudioSoundEditor
             {
                 m_errorLast = enumErrorCodes.ERR_NOERROR;
                 string formattedTime = new String(wcBufferOut);;
-                return formattedTime.Trim();
+                return formattedTime.TrimEnd('\0').Trim();
             }
             m_errorLast = (enumErrorCodes)nRetval;
             return "";
@@ -502,7 +501,7 @@ namespace AudioSoundEditor
             {
                 m_errorLast = enumErrorCodes.ERR_NOERROR;
                 string formattedTime = new String(wcBufferOut);;
-                return formattedTime.Trim();
+                return formattedTime.TrimEnd('\0').Trim();
             }
             m_errorLast = (enumErrorCodes)nRetval;
             return "";
@@ -526,7 +525,7 @@ namespace AudioSoundEditor
 	        {
 		        m_errorLast = enumErrorCodes.ERR_NOERROR;
 		        string formattedTime = new String(wcBufferOut);;
-                return formattedTime.Trim();
+                return formattedTime.TrimEnd('\0').Trim();
             }
 	
 	        m_errorLast = (enumErrorCodes)nRetval;
