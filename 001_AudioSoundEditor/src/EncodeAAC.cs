@@ -110,10 +110,10 @@ namespace AudioSoundEditor
             if (nError == 0)
             {
                 m_editor.m_errorLast = enumErrorCodes.ERR_NOERROR;
-                // The string keeps every char of the buffer, and Trim removes only whitespace, not
-                // any trailing null chars.
+                // The string keeps every char of the buffer, so the trailing null chars are removed
+                // before the whitespace is trimmed.
                 string strName = new string(lpszDesc);
-                return strName.Trim();
+                return strName.TrimEnd('\0').Trim();
             }
             else
                 m_editor.m_errorLast = (enumErrorCodes)nError;
