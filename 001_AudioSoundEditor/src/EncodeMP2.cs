@@ -110,7 +110,7 @@ namespace AudioSoundEditor
             if (nError == 0)
             {
                 m_editor.m_errorLast = enumErrorCodes.ERR_NOERROR;
-                string strName = new string(lpszDesc);
+                string strName = new string(lpszDesc).Split('\0')[0];
                 return strName.Trim();
             }
             else
