@@ -66,6 +66,7 @@ namespace JalteBex
         protected short djEditorPlaybackTempoSet(short nEditor, float fTempoPerc) => NA;
         protected short djEditorStoreMemoryOnTempFile(string strPathname) => NA;
         protected short djGetInputDeviceType(short nInputDevice, ref int nDeviceType, ref bool bLoopbackDevice) => NA;
+        protected short djLoadInternetStreamWithFallback(short nPlayer, string szURLMain, string szURLFallback1, string szURLFallback2, short nRetries, short nRetryDelay) => NA;
         protected short djPlaySoundRangeWithRate(short nPlayer, float fInitialPos, float fFinalPos, bool bUseFinalPosAsOffset, float nSampleRateMultiplier) => NA;
         protected int djPlayerRequestExportToFile(short nEditor, int nFrequency, int nChannels, int nBitsPerSample, int nStartPosition, int nEndPosition, string strPathname) => NA;
         protected short djRecognizeByFileInMemory(IntPtr hWndTarget, char[] pBuffer, int nBufferLength, bool bWaitCompletion, ref int nUniqueId) => NA;

@@ -247,7 +247,7 @@ namespace JalteBex
         }
         public short LoadInternetStreamWithFallback(short nPlayer, string szURLMain, string szURLFallback1, string szURLFallback2, short nRetries, short nRetryDelay)
         {
-            return LoadInternetStreamWithFallback(nPlayer, szURLMain, szURLFallback1, szURLFallback2, nRetries, nRetryDelay);
+            return djLoadInternetStreamWithFallback(nPlayer, szURLMain, szURLFallback1, szURLFallback2, nRetries, nRetryDelay);
         }
         public short VolumeCurveDesignerDisplayCurveTypeGet(Int32 dwUniqueId, ref short nCurveType, ref bool bPointsModified)
         {
