@@ -2014,6 +2014,7 @@ namespace AudioSoundEditor
             settings.nSelectionMode = (enumWaveformSelectionMode)settingsDLL.nSelectionMode;
             m_editor.IntToColor(settingsDLL.colorWaveLineSelPeak, ref settings.colorWaveLineSelPeak);
             m_editor.IntToColor(settingsDLL.colorWaveLineSelCenter, ref settings.colorWaveLineSelCenter);
+            m_editor.IntToColor(settingsDLL.colorWaveSelBackground, ref settings.colorWaveSelBackground);
             m_editor.IntToColor(settingsDLL.colorTransparentGlass, ref settings.colorTransparentGlass);
             settings.nTransparentGlassFactor = settingsDLL.nTransparentGlassFactor;
             m_editor.IntToColor(settingsDLL.colorVolumeLevelLine, ref settings.colorVolumeLevelLine);

@@ -83,6 +83,15 @@ namespace AudioSoundEditor.Tests
             Assert.Equal(new[] { 150, 250 }, new[] { nBegin, nEnd });
             Application.DoEvents();
             Assert.Equal(250, nRangeEventEnd);
+
+            // the selection's background colour is read back like the other wave settings
+            WANALYZER_WAVEFORM_SETTINGS wave = new WANALYZER_WAVEFORM_SETTINGS();
+            analyzer.SettingsWaveGet(ref wave);
+            wave.colorWaveSelBackground = Color.Red;
+            analyzer.SettingsWaveSet(wave);
+            WANALYZER_WAVEFORM_SETTINGS waveBack = new WANALYZER_WAVEFORM_SETTINGS();
+            analyzer.SettingsWaveGet(ref waveBack);
+            Assert.Equal(Color.Red.ToArgb(), waveBack.colorWaveSelBackground.ToArgb());
         }
 
         [Fact]
