@@ -51,7 +51,7 @@ namespace AudioSoundEditor {
 			if (nResult == 0) {
 				m_errorLast = enumErrorCodes.ERR_NOERROR;
 				string pstrFileName = new string(pPath);
-				return pstrFileName.Trim();
+				return pstrFileName.TrimEnd('\0').Trim();
 			}
 			m_errorLast = (enumErrorCodes) nResult;
 			return "";
@@ -196,7 +196,7 @@ namespace AudioSoundEditor {
 			if (nResult == 0) {
 				m_errorLast = enumErrorCodes.ERR_NOERROR;
 				string pstrInfo = new string(pInfo);
-				return pstrInfo.Trim();
+				return pstrInfo.TrimEnd('\0').Trim();
 			}
 			m_errorLast = (enumErrorCodes) nResult;
 			return "";
@@ -211,7 +211,7 @@ namespace AudioSoundEditor {
 			if (nResult == 0) {
 				m_errorLast = enumErrorCodes.ERR_NOERROR;
 				string pstrTimeReturn = new string(pstrTime);
-				return pstrTimeReturn.Trim();
+				return pstrTimeReturn.TrimEnd('\0').Trim();
 			}
 			m_errorLast = (enumErrorCodes) nResult;
 			return "";
@@ -262,7 +262,7 @@ namespace AudioSoundEditor {
 			if (nResult == 0) {
 				m_errorLast = enumErrorCodes.ERR_NOERROR;
 				string pstrTimeReturn = new string(pstrTime);
-				return pstrTimeReturn.Trim();
+				return pstrTimeReturn.TrimEnd('\0').Trim();
 			}
 			m_errorLast = (enumErrorCodes) nResult;
 			return "";
@@ -285,7 +285,7 @@ namespace AudioSoundEditor {
 			if (nResult == 0) {
 				m_errorLast = enumErrorCodes.ERR_NOERROR;
 				string pstrDevice = new string(pDevice);
-				return pstrDevice.Trim();
+				return pstrDevice.TrimEnd('\0').Trim();
 			}
 			m_errorLast = (enumErrorCodes) nResult;
 			return "";

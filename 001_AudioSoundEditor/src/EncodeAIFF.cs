@@ -62,7 +62,7 @@ namespace AudioSoundEditor
             {
                 m_editor.m_errorLast = enumErrorCodes.ERR_NOERROR;
                 string strName = new string(lpszDesc);
-                return strName.Trim();
+                return strName.TrimEnd('\0').Trim();
             }
             else
                 m_editor.m_errorLast = (enumErrorCodes)nError;

@@ -60,14 +60,14 @@ namespace AudioSoundEditor
         public string GetEncodeModeDesc(short nEncodeModeIndex)
         {
             char[] chrDesc = new char[1024];
-            // The buffer is 1024 chars and that size is passed along; unused slots stay '\0', and
-            // Trim removes them along with surrounding whitespace.
+            // The buffer is 1024 chars and that size is passed along; unused slots stay '\0' and
+            // are removed along with surrounding whitespace.
             int ret = m_editor.DJ.GetEncodeModeDescDotNet((short) enumAudioTypes.AUDIO_TYPE_W64, nEncodeModeIndex, chrDesc, 1024);
             if (ret == (int) enumErrorCodes.ERR_NOERROR)
             {
                 m_editor.m_errorLast = enumErrorCodes.ERR_NOERROR;
                 string strDesc = new string(chrDesc);
-                return strDesc.Trim();
+                return strDesc.TrimEnd('\0').Trim();
             }
             // Error
             m_editor.m_errorLast = (enumErrorCodes) ret;

@@ -71,7 +71,7 @@ namespace AudioSoundEditor
             {
                 m_editor.m_errorLast = enumErrorCodes.ERR_NOERROR;
                 string strDesc = new string(chrDesc);
-                return strDesc.Trim();
+                return strDesc.TrimEnd('\0').Trim();
             }
             // Error
             m_editor.m_errorLast = (enumErrorCodes) ret;

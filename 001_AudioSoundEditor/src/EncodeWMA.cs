@@ -132,7 +132,7 @@ namespace AudioSoundEditor
             {
                 m_editor.m_errorLast = enumErrorCodes.ERR_NOERROR;
                 string strDesc = new string(chrDesc);
-                return strDesc.Trim();
+                return strDesc.TrimEnd('\0').Trim();
             }
             // Error
             m_editor.m_errorLast = (enumErrorCodes) ret;
@@ -303,7 +303,7 @@ namespace AudioSoundEditor
 
                 m_editor.m_errorLast = enumErrorCodes.ERR_NOERROR;
                 string strDesc = new string(chrDesc);
-                return strDesc.Trim();
+                return strDesc.TrimEnd('\0').Trim();
             }
             // Error
             m_editor.m_errorLast = (enumErrorCodes) ret;
@@ -340,7 +340,7 @@ namespace AudioSoundEditor
 
                 m_editor.m_errorLast = enumErrorCodes.ERR_NOERROR;
                 string strDesc = new string(chrDesc);
-                return strDesc.Trim();
+                return strDesc.TrimEnd('\0').Trim();
             }
             // Error
             m_editor.m_errorLast = (enumErrorCodes) ret;

@@ -535,11 +535,11 @@ public class SpectrumEnh
 		lf.lfQuality = dllLogFront.lfQuality;            
 		lf.lfPitchAndFamily = dllLogFront.lfPitchAndFamily;     
 		// The buffer was filled by the engine and is always 256 chars long; new string keeps every
-		// char, including the trailing nulls after the face name. Trim removes them, because
-		// char.IsWhiteSpace counts '\0' as white space; without it the face name would carry
-		// padding into FromLogFont.
+		// char, including the trailing nulls after the face name. They are removed before Trim,
+		// because char.IsWhiteSpace does not count '\0' as white space; without that the face
+		// name would carry padding into FromLogFont.
 		lf.lfFaceName = new string(bufFaceName);
-		lf.lfFaceName = lf.lfFaceName.Trim();
+		lf.lfFaceName = lf.lfFaceName.TrimEnd('\0').Trim();
 		fontText = Font.FromLogFont(lf);
 
 		return m_editor.m_errorLast;

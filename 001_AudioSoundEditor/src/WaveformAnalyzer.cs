@@ -1467,10 +1467,10 @@ namespace AudioSoundEditor
 			LogFontText.lfClipPrecision = lf.lfClipPrecision;
 			LogFontText.lfQuality = lf.lfQuality;
 			LogFontText.lfPitchAndFamily = lf.lfPitchAndFamily;
-			// The whole 256-char buffer becomes the face name. Trim removes whitespace and also
-			// '\0', which char.IsWhiteSpace does not count as whitespace.
+			// The whole 256-char buffer becomes the face name. The trailing '\0' chars, which
+			// char.IsWhiteSpace does not count as whitespace, are removed before Trim.
 			LogFontText.lfFaceName = new string(pFontName);
-            LogFontText.lfFaceName = LogFontText.lfFaceName.Trim();
+            LogFontText.lfFaceName = LogFontText.lfFaceName.TrimEnd('\0').Trim();
 
             // Replaces the caller's Font reference with a new Font built from the engine's font
             // description.
@@ -1948,11 +1948,11 @@ namespace AudioSoundEditor
 			LogFontText.lfClipPrecision = lf.lfClipPrecision;
 			LogFontText.lfQuality = lf.lfQuality;
 			LogFontText.lfPitchAndFamily = lf.lfPitchAndFamily;
-			// Trim removes whitespace and also '\0', which char.IsWhiteSpace does not count as
-			// whitespace. That strips the buffer's unused tail so FromLogFont receives the bare
-			// face name.
+			// The trailing '\0' chars, which char.IsWhiteSpace does not count as whitespace, are
+			// removed before Trim. That strips the buffer's unused tail so FromLogFont receives the
+			// bare face name.
 			LogFontText.lfFaceName = new string(pFontName);
-            LogFontText.lfFaceName = LogFontText.lfFaceName.Trim();
+            LogFontText.lfFaceName = LogFontText.lfFaceName.TrimEnd('\0').Trim();
 
             fontText = Font.FromLogFont(LogFontText);
             
