@@ -581,8 +581,8 @@ namespace AudioSoundEditor
 					AudioExtractFromVideoDoneEventArgs sEvtAudioExtractFromVideoDone = new AudioExtractFromVideoDoneEventArgs();
 					// Only the low 16 bits are used, read as signed, so 0xFFFF becomes -1 before
 					// the cast to an error code.
-					short nBendHmsResult = (short) nLParam;
-					sEvtAudioExtractFromVideoDone.nResult = (enumErrorCodes) nBendHmsResult;
+					short nExtractResult = (short) nLParam;
+					sEvtAudioExtractFromVideoDone.nResult = (enumErrorCodes) nExtractResult;
 					if(AudioExtractFromVideoDone != null)
 						AudioExtractFromVideoDone(this, sEvtAudioExtractFromVideoDone);
 					break;
@@ -647,13 +647,13 @@ namespace AudioSoundEditor
 					break;
 
 				case DjMessages.UM_WAVESCROLLER_MANUAL_SCROLL:
-					short hPlayerManalScroll = (short) nWParam;
+					short hPlayerManualScroll = (short) nWParam;
 					IntPtr hWndWaveformScrollerManualScroll = (IntPtr) nLParam;
-					WaveScrollerMabualScrollEventArgs sEvtWaveScrollerManalScroll = new WaveScrollerMabualScrollEventArgs();
-					sEvtWaveScrollerManalScroll.hWndWaveformScroller = hWndWaveformScrollerManualScroll;
-					sEvtWaveScrollerManalScroll.nNewPosInMs = DJ.GetCurrentPos(hPlayerManalScroll);
+					WaveScrollerManualScrollEventArgs sEvtWaveScrollerManualScroll = new WaveScrollerManualScrollEventArgs();
+					sEvtWaveScrollerManualScroll.hWndWaveformScroller = hWndWaveformScrollerManualScroll;
+					sEvtWaveScrollerManualScroll.nNewPosInMs = DJ.GetCurrentPos(hPlayerManualScroll);
 					if(WaveScrollerManualScroll != null)
-						WaveScrollerManualScroll (this, sEvtWaveScrollerManalScroll);
+						WaveScrollerManualScroll (this, sEvtWaveScrollerManualScroll);
 					break;
 
 				case DjMessages.UM_WAVEANALYZER_HORZLINE_MOVED:
@@ -979,16 +979,16 @@ namespace AudioSoundEditor
 					break;
 
 				case DjMessages.UM_TRACKSBOARD_ITEM_DBLCLICK:
-					short hPlayerMouseActionMmsBClick = (short) nWParam;
-					int nMouseActionIdMmsBClick = nLParam;
-					JalteBex.MOUSE_ACTION_DESC_3 sMouseActionMmsBClick = new JalteBex.MOUSE_ACTION_DESC_3();
-					if(DJ.TrackBoardMouseActionGet3(hPlayerMouseActionMmsBClick, nMouseActionIdMmsBClick, sMouseActionMmsBClick) != 0)
+					short hPlayerMouseActionMmsTracksDblClick = (short) nWParam;
+					int nMouseActionIdMmsTracksDblClick = nLParam;
+					JalteBex.MOUSE_ACTION_DESC_3 sMouseActionMmsTracksDblClick = new JalteBex.MOUSE_ACTION_DESC_3();
+					if(DJ.TrackBoardMouseActionGet3(hPlayerMouseActionMmsTracksDblClick, nMouseActionIdMmsTracksDblClick, sMouseActionMmsTracksDblClick) != 0)
 						break;
 
 					TracksBoardItemClickEventArgs sEvtTracksBoardItemDblClick = new TracksBoardItemClickEventArgs();
-					sEvtTracksBoardItemDblClick.nButton = (enumMouseButtons) sMouseActionMmsBClick.nAction;
-					sEvtTracksBoardItemDblClick.nUniqueID = (int) sMouseActionMmsBClick.nUniqueIdGraphItem;
-					sEvtTracksBoardItemDblClick.nPressPosInMs = sMouseActionMmsBClick.nPressPosInMs;
+					sEvtTracksBoardItemDblClick.nButton = (enumMouseButtons) sMouseActionMmsTracksDblClick.nAction;
+					sEvtTracksBoardItemDblClick.nUniqueID = (int) sMouseActionMmsTracksDblClick.nUniqueIdGraphItem;
+					sEvtTracksBoardItemDblClick.nPressPosInMs = sMouseActionMmsTracksDblClick.nPressPosInMs;
 					if(TracksBoardItemDblClick != null)
 						TracksBoardItemDblClick(this, sEvtTracksBoardItemDblClick);
 					break;

@@ -556,9 +556,9 @@ namespace AudioSoundEditor
 
     //--------------------------------------------------------------------------------
     /// <summary>
-    /// Contents for the WaveScrollerMabualScrollEventArgs event
+    /// Contents for the WaveScrollerManualScrollEventArgs event
     /// </summary>
-    public class WaveScrollerMabualScrollEventArgs : WaveScrollerEventArgs
+    public class WaveScrollerManualScrollEventArgs : WaveScrollerEventArgs
     {
         /// <summary>
         /// This position is a long, unlike the int millisecond fields elsewhere in this file, so

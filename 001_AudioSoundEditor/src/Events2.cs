@@ -204,7 +204,7 @@ namespace AudioSoundEditor
     public delegate void WaveAnalyzerSpectralViewStartEventHandler(object sender, EventArgs e);
     public delegate void WaveAnalyzerWaveRangeLeavedEventHandler(object sender, WaveAnalyzerWaveRangeEventArgs e);
     public delegate void WaveAnalyzerWaveRangeReachedEventHandler(object sender, WaveAnalyzerWaveRangeEventArgs e);
-    public delegate void WaveScrollerManualScrollEventHandler(object sender, WaveScrollerMabualScrollEventArgs e);
+    public delegate void WaveScrollerManualScrollEventHandler(object sender, WaveScrollerManualScrollEventArgs e);
     public delegate void WaveScrollerMouseNotificationEventHandler(object sender, WaveScrollerMouseNotificationEventArgs e);
     public delegate void ZipOperationDoneEventHandler(object sender, ZipOperationDoneEventArgs e);
     public delegate void ZipOperationPercEventHandler(object sender, ZipOperationPercEventArgs e);

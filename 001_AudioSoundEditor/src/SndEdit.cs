@@ -492,14 +492,14 @@ public class SpectrumEnh
 		//Convert settings
 		JalteBex.SPECTR_ENH_RULERS_SETTINGS_DLL dllExternal = new 
 			JalteBex.SPECTR_ENH_RULERS_SETTINGS_DLL();
-		JalteBex.ADJ_LOGFONT_DLL dllLogFront = new 
+		JalteBex.ADJ_LOGFONT_DLL dllLogFont = new 
 			JalteBex.ADJ_LOGFONT_DLL();
 
 		//Call DLL
 		m_editor.m_errorLast = (enumErrorCodes)m_editor.DJ.
 			SpectrumEnhGetRulersSettings((short)(m_editor.m_nEditorIndex + 2000), 
 			ref dllExternal, 
-			ref dllLogFront, bufFaceName, ref nBufferSize);
+			ref dllLogFont, bufFaceName, ref nBufferSize);
 
 		//Check if succeeded
 		if (m_editor.m_errorLast != enumErrorCodes.ERR_OK)
@@ -521,19 +521,19 @@ public class SpectrumEnh
 			ref settings.colorText);
 
 		LOGFONT lf = new LOGFONT();  
-		lf.lfHeight	= dllLogFront.lfHeight;              
-		lf.lfWidth	= dllLogFront.lfWidth;               
-		lf.lfEscapement = dllLogFront.lfEscapement;         
-		lf.lfOrientation = dllLogFront.lfOrientation;        
-		lf.lfWeight = dllLogFront.lfWeight;             
-		lf.lfItalic	= dllLogFront.lfItalic;               
-		lf.lfUnderline	= dllLogFront.lfUnderline;           
-		lf.lfStrikeOut = dllLogFront.lfStrikeOut;          
-		lf.lfCharSet = dllLogFront.lfCharSet;            
-		lf.lfOutPrecision = dllLogFront.lfOutPrecision;       
-		lf.lfClipPrecision = dllLogFront.lfClipPrecision;      
-		lf.lfQuality = dllLogFront.lfQuality;            
-		lf.lfPitchAndFamily = dllLogFront.lfPitchAndFamily;     
+		lf.lfHeight	= dllLogFont.lfHeight;              
+		lf.lfWidth	= dllLogFont.lfWidth;               
+		lf.lfEscapement = dllLogFont.lfEscapement;         
+		lf.lfOrientation = dllLogFont.lfOrientation;        
+		lf.lfWeight = dllLogFont.lfWeight;             
+		lf.lfItalic	= dllLogFont.lfItalic;               
+		lf.lfUnderline	= dllLogFont.lfUnderline;           
+		lf.lfStrikeOut = dllLogFont.lfStrikeOut;          
+		lf.lfCharSet = dllLogFont.lfCharSet;            
+		lf.lfOutPrecision = dllLogFont.lfOutPrecision;       
+		lf.lfClipPrecision = dllLogFont.lfClipPrecision;      
+		lf.lfQuality = dllLogFont.lfQuality;            
+		lf.lfPitchAndFamily = dllLogFont.lfPitchAndFamily;     
 		// The buffer was filled by the engine and is always 256 chars long; new string keeps every
 		// char, including the trailing nulls after the face name. They are removed before Trim,
 		// because char.IsWhiteSpace does not count '\0' as white space; without that the face

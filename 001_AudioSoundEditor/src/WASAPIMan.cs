@@ -162,16 +162,16 @@ namespace AudioSoundEditor
         /// <returns></returns>
         public enumErrorCodes RenderDeviceChannelsGet(int nDeviceIndex, ref int nChannelsCount)
         {
-            int nn = m_editor.DJ.WasapiGetDeviceChannelsCount((short)nDeviceIndex, 0);
+            int nChannels = m_editor.DJ.WasapiGetDeviceChannelsCount((short)nDeviceIndex, 0);
 
-            if (nn >= 0)
+            if (nChannels >= 0)
             {
                 m_editor.m_errorLast = enumErrorCodes.ERR_NOERROR;
-                nChannelsCount = nn;
+                nChannelsCount = nChannels;
             }
             else
             {
-                m_editor.m_errorLast = (enumErrorCodes)nn;
+                m_editor.m_errorLast = (enumErrorCodes)nChannels;
                 nChannelsCount = 0;
             }
 

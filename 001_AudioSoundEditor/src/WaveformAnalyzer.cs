@@ -1422,10 +1422,10 @@ namespace AudioSoundEditor
 
 			// The face name is taken from Font.Name, not from the LOGFONT, because the native
 			// record carries no face name field.
-			string lfFacenName = fontText.Name;
+			string strFaceName = fontText.Name;
 
 			m_editor.m_errorLast = (enumErrorCodes)m_editor.DJ.WaveformAnalyzerGraphicItemBuddyTextSet((short)(m_editor.m_nEditorIndex + 2000),
-                nUniqueID, strText, ref settingsDLL, ref lf, lfFacenName);
+                nUniqueID, strText, ref settingsDLL, ref lf, strFaceName);
 
             return m_editor.m_errorLast;
         }

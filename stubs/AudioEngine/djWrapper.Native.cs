@@ -88,7 +88,7 @@ namespace JalteBex
         protected short djRecordedSoundPlaySoundRangeWithRate(short nRecorder, float fInitialPos, float fFinalPos, bool bUseFinalPosAsOffset, float nSampleRateMultiplier) => NA;
         protected short djRecorderStartFromPlayer(short nRecorder, int nPlayerHandle, bool bApplyBeforeEffects, int nInputFormatIndex, string szOutputPathname) => NA;
         protected short djRecorderStartFromPlayerW(short nRecorder, int nPlayerHandle, bool bApplyBeforeEffects, int nInputFormatIndex, string szOutputPathname) => NA;
-        protected short djRecorderStartParamFromPlayer(short nRecorder, int nPlayerHandle, bool bApplyBeforeEffects, int dwFrequency, int dwChannels, int dwBits, string szInputPathname) => NA;
+        protected short djRecorderStartParamFromPlayer(short nRecorder, int nPlayerHandle, bool bApplyBeforeEffects, int dwFrequency, int dwChannels, int dwBits, string szOutputPathname) => NA;
         protected short djRecorderStartParamFromPlayerW(short nRecorder, int nPlayerHandle, bool bApplyBeforeEffects, int dwFrequency, int dwChannels, int dwBits, string szOutputPathname) => NA;
         protected short djSetFolderForTempFiles(string strPath) => NA;
         protected short djSetPlayerEncodingParameters(short nEditor, EDITOR_ENCODING_DESC EncodingDesc) => NA;

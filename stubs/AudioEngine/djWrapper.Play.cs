@@ -84,10 +84,10 @@ namespace JalteBex
             e.nPosMs = nMs;
             return 0;
         }
-        public long GetCurrentPos(short hPlayerManalScroll)
+        public long GetCurrentPos(short nPlayerId)
         {
             short nError;
-            return Loaded(hPlayerManalScroll, out nError) == null ? nError : Ed(hPlayerManalScroll).Position;
+            return Loaded(nPlayerId, out nError) == null ? nError : Ed(nPlayerId).Position;
         }
         public void SetRewindOnEOF(short nPlayerId, bool bRewind)
         {

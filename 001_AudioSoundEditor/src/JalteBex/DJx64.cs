@@ -404,16 +404,12 @@ namespace JalteBex
             return djRecorderStartParamFromPlayerW(nRecorder, nPlayerHandle, bApplyBeforeEffects, dwFrequency,
                                                         dwChannels, dwBits, szOutputPathname);
         }
-        /// <summary>
-        /// The last parameter is named szInputPathname here but is passed in the position that the
-        /// W variant names szOutputPathname.
-        /// </summary>
         public short RecorderStartParamFromPlayer(short nRecorder, Int32 nPlayerHandle, bool bApplyBeforeEffects,
                                                 Int32 dwFrequency, Int32 dwChannels, Int32 dwBits,
-                                                string szInputPathname)
+                                                string szOutputPathname)
         {
             return djRecorderStartParamFromPlayer(nRecorder, nPlayerHandle, bApplyBeforeEffects, dwFrequency,
-                                                        dwChannels, dwBits, szInputPathname);
+                                                        dwChannels, dwBits, szOutputPathname);
         }
 
         /// <summary>
