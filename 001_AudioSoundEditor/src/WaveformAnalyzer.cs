@@ -199,18 +199,15 @@ namespace AudioSoundEditor
             return m_editor.m_errorLast;
         }
 
-        /// <summary>
-        /// The engine's zoom call takes a direction flag: 0 zooms in and 1 zooms out (see ZoomOut).
-        /// </summary>
         public enumErrorCodes ZoomIn()
         {
-            m_editor.m_errorLast = (enumErrorCodes)m_editor.DJ.WaveformAnalyzerZoom((short)(m_editor.m_nEditorIndex + 2000), 0);
+            m_editor.m_errorLast = (enumErrorCodes)m_editor.DJ.WaveformAnalyzerZoom((short)(m_editor.m_nEditorIndex + 2000), (int)enumZoomDirections.ZOOM_DIR_IN);
             return m_editor.m_errorLast;
         }
 
         public enumErrorCodes ZoomOut()
         {
-            m_editor.m_errorLast = (enumErrorCodes)m_editor.DJ.WaveformAnalyzerZoom((short)(m_editor.m_nEditorIndex + 2000), 1);
+            m_editor.m_errorLast = (enumErrorCodes)m_editor.DJ.WaveformAnalyzerZoom((short)(m_editor.m_nEditorIndex + 2000), (int)enumZoomDirections.ZOOM_DIR_OUT);
             return m_editor.m_errorLast;
         }
 
@@ -2193,7 +2190,7 @@ namespace AudioSoundEditor
         {
 			// The device context arrives already as an int, and the caller owns it.
 			m_editor.m_errorLast = (enumErrorCodes)m_editor.DJ.DrawWaveSnapshotViewOnHDC((short) (m_editor.m_nEditorIndex+2000), (short)nMode, hDC, nPosLeft,
-				nPosTop, nWidth, nHeight, (short)nChannel, (bShowMaskedGraphicItems == true ? true : false), nStartPos, nEndPos);
+				nPosTop, nWidth, nHeight, (short)nChannel, bShowMaskedGraphicItems, nStartPos, nEndPos);
                 
             return m_editor.m_errorLast;
         }
