@@ -28,7 +28,7 @@ namespace AudioSoundEditor
 				DJ.StopRealTimeClock();
 				DJ.GraphicBarsDestroyFromCtrl(Handle);
 				DJ.RemoveAllocatedPlayers(m_nPlayerIndex, 1);
-				DJ.RemoveEditor((short) m_nEditorIndex);
+				DJ.RemoveEditor(m_nEditorIndex);
 				DJ.DotNetExit();
 				// After teardown, the cached last error is reset, so a stale engine error is not
 				// reported later.
@@ -268,7 +268,7 @@ namespace AudioSoundEditor
 					WaveAnalyzerMouseActionEventArgs sMouseActionDesc = new WaveAnalyzerMouseActionEventArgs();
 					sMouseActionDesc.nAction = (enumMouseActions) sMouseActionMms.nAction;
 					sMouseActionDesc.nFlags = (uint) sMouseActionMms.nFlags;
-					sMouseActionDesc.nPressPosInPix = (int) sMouseActionMms.nPressPosInPix;
+					sMouseActionDesc.nPressPosInPix = sMouseActionMms.nPressPosInPix;
 					sMouseActionDesc.nPressPosInMs = sMouseActionMms.nPressPosInMs;
 					if(WaveAnalyzerMouseAction != null)
 						WaveAnalyzerMouseAction(this, sMouseActionDesc);
@@ -280,7 +280,7 @@ namespace AudioSoundEditor
 					sMouseActionNotification.nFlags = (uint) sMouseActionMms.nFlags;
 					sMouseActionNotification.xPos = sMouseActionMms.xPos;
 					sMouseActionNotification.yPos = sMouseActionMms.yPos;
-					sMouseActionNotification.nPressPosInPix = (int) sMouseActionMms.nPressPosInPix;
+					sMouseActionNotification.nPressPosInPix = sMouseActionMms.nPressPosInPix;
 					sMouseActionNotification.nPressPosInMs = sMouseActionMms.nPressPosInMs;
 					if(WaveAnalyzerMouseNotification != null)
 						WaveAnalyzerMouseNotification(this, sMouseActionNotification);
@@ -465,8 +465,8 @@ namespace AudioSoundEditor
 					// This blocks the window procedure, and with it all other messages, for 100 ms
 					// before the detection results are read.
 					SleepEx(100, false);
-					int nEditorSoundDuration = DJ.EditorGetSoundDuration((short)m_nEditorIndex);
-					int nPortionsNum = DJ.EditorSilenceDetectionGetPortionsNum((short)m_nEditorIndex);
+					int nEditorSoundDuration = DJ.EditorGetSoundDuration(m_nEditorIndex);
+					int nPortionsNum = DJ.EditorSilenceDetectionGetPortionsNum(m_nEditorIndex);
 					int nPortionBegin = 0;
 					int nPortionEnd = 0;
 					int nPosAudibleStart = 0;
@@ -476,7 +476,7 @@ namespace AudioSoundEditor
 					{
 						if(nPortionsNum == 1)
 						{
-							DJ.EditorSilenceDetectionGetPortion((short)m_nEditorIndex, 0, ref nPortionBegin, ref nPortionEnd);
+							DJ.EditorSilenceDetectionGetPortion(m_nEditorIndex, 0, ref nPortionBegin, ref nPortionEnd);
 							// A single silent portion that starts at 0 is leading silence, so
 							// audio begins where it ends. For example, duration 10000 and portion
 							// 0 to 1200 give an audible range of 1200 to 10000.
@@ -503,12 +503,12 @@ namespace AudioSoundEditor
 							// With several portions, only the first can trim the start and only
 							// the last can trim the end. For example, with 0 to 500 first and 9000
 							// to 10000 last, the audible range is 500 to 9000.
-							DJ.EditorSilenceDetectionGetPortion((short)m_nEditorIndex, 0, ref nPortionBegin, ref nPortionEnd);
+							DJ.EditorSilenceDetectionGetPortion(m_nEditorIndex, 0, ref nPortionBegin, ref nPortionEnd);
 							if(nPortionBegin == 0)
 								nPosAudibleStart = nPortionEnd;
 							else
 								nPosAudibleStart = 0;
-							DJ.EditorSilenceDetectionGetPortion((short)m_nEditorIndex, nPortionsNum - 1, ref nPortionBegin, ref nPortionEnd);
+							DJ.EditorSilenceDetectionGetPortion(m_nEditorIndex, nPortionsNum - 1, ref nPortionBegin, ref nPortionEnd);
 							if(nPortionEnd == nEditorSoundDuration)
 								nPosAudibleEnd = nPortionBegin;
 							else
@@ -556,8 +556,7 @@ namespace AudioSoundEditor
 						// OR-ing with 0xFFFF0000 fills the upper 16 bits for any non-zero code,
 						// which sign-extends a negative 16-bit value into the matching 32-bit
 						// error. For example, 0xFFFE becomes -2. A code of 0 is left as 0.
-						int nResult32Bits = (int) -65536;
-						nResultConvertSoundFileDone |= nResult32Bits;
+						nResultConvertSoundFileDone |= -65536;
 					}
 					sEvtConvertSoundFileDone.nResult = (enumErrorCodes) nResultConvertSoundFileDone;
 					if(ConvertSoundFileDone != null)
@@ -640,7 +639,7 @@ namespace AudioSoundEditor
 					sEvtWaveScrollerMouseNotification.nFlags = (uint) sMouseActionScroller.nFlags;
 					sEvtWaveScrollerMouseNotification.xPos = sMouseActionScroller.xPos;
 					sEvtWaveScrollerMouseNotification.yPos = sMouseActionScroller.yPos;
-					sEvtWaveScrollerMouseNotification.nPressPosInPix = (int) sMouseActionScroller.nPressPosInPix;
+					sEvtWaveScrollerMouseNotification.nPressPosInPix = sMouseActionScroller.nPressPosInPix;
 					sEvtWaveScrollerMouseNotification.nPressPosInMs = sMouseActionScroller.nPressPosInMs;
 					if(WaveScrollerMouseNotification != null)
 						WaveScrollerMouseNotification(this, sEvtWaveScrollerMouseNotification);
@@ -733,11 +732,11 @@ namespace AudioSoundEditor
 
 					WaveAnalyzerGraphItemClickEventArgs sEvtWaveAnalyzerGraphicItemClick = new WaveAnalyzerGraphItemClickEventArgs();
 					sEvtWaveAnalyzerGraphicItemClick.nButton = (enumMouseButtons) sMouseActionMmsClick.nAction;
-					sEvtWaveAnalyzerGraphicItemClick.nUniqueID = (int) sMouseActionMmsClick.nUniqueIdGraphItem;
-					sEvtWaveAnalyzerGraphicItemClick.nFlags = (int) sMouseActionMmsClick.nFlags;
+					sEvtWaveAnalyzerGraphicItemClick.nUniqueID = sMouseActionMmsClick.nUniqueIdGraphItem;
+					sEvtWaveAnalyzerGraphicItemClick.nFlags = sMouseActionMmsClick.nFlags;
 					sEvtWaveAnalyzerGraphicItemClick.xPos = sMouseActionMmsClick.xPos;
 					sEvtWaveAnalyzerGraphicItemClick.yPos = sMouseActionMmsClick.yPos;
-					short nGraphicItemType = (short) 0;
+					short nGraphicItemType = 0;
 					DJ.WaveformAnalyzerGraphicItemGetType((short) nWParam, sEvtWaveAnalyzerGraphicItemClick.nUniqueID, ref nGraphicItemType);
 					sEvtWaveAnalyzerGraphicItemClick.nGraphicItemType = (enumGraphicItemType) nGraphicItemType;
 					if(WaveAnalyzerGraphicItemClick != null)
@@ -753,11 +752,11 @@ namespace AudioSoundEditor
 
 					WaveAnalyzerGraphItemClickEventArgs sEvtWaveAnalyzerGraphItemDblClick = new WaveAnalyzerGraphItemClickEventArgs();
 					sEvtWaveAnalyzerGraphItemDblClick.nButton = (enumMouseButtons) sMouseActionMmsDblClick.nAction;
-					sEvtWaveAnalyzerGraphItemDblClick.nUniqueID = (int) sMouseActionMmsDblClick.nUniqueIdGraphItem;
-					sEvtWaveAnalyzerGraphItemDblClick.nFlags = (int) sMouseActionMmsDblClick.nFlags;
+					sEvtWaveAnalyzerGraphItemDblClick.nUniqueID = sMouseActionMmsDblClick.nUniqueIdGraphItem;
+					sEvtWaveAnalyzerGraphItemDblClick.nFlags = sMouseActionMmsDblClick.nFlags;
 					sEvtWaveAnalyzerGraphItemDblClick.xPos = sMouseActionMmsDblClick.xPos;
 					sEvtWaveAnalyzerGraphItemDblClick.yPos = sMouseActionMmsDblClick.yPos;
-					short nGraphicItemTypeDblClick = (short) 0;
+					short nGraphicItemTypeDblClick = 0;
 					DJ.WaveformAnalyzerGraphicItemGetType((short) nWParam, sEvtWaveAnalyzerGraphItemDblClick.nUniqueID, ref nGraphicItemTypeDblClick);
 					sEvtWaveAnalyzerGraphItemDblClick.nGraphicItemType = (enumGraphicItemType) nGraphicItemTypeDblClick;
 					if(WaveAnalyzerGraphicItemDblClick != null)
@@ -930,7 +929,7 @@ namespace AudioSoundEditor
 					if(nVolumePointChange == (short) -1)
 						sEvtTracksBoardItemChange.nVolumePoint = -1;
 					else
-						sEvtTracksBoardItemChange.nVolumePoint = (short) nVolumePointChange;
+						sEvtTracksBoardItemChange.nVolumePoint = nVolumePointChange;
 
 					if(TracksBoardItemVolumeChanged != null)
 						TracksBoardItemVolumeChanged(this, sEvtTracksBoardItemChange);
@@ -950,7 +949,7 @@ namespace AudioSoundEditor
 					sMouseActionTrackNotification.nFlags = (uint) sMouseActionMmsTracks.nFlags;
 					sMouseActionTrackNotification.xPos = sMouseActionMmsTracks.xPos;
 					sMouseActionTrackNotification.yPos = sMouseActionMmsTracks.yPos;
-					sMouseActionTrackNotification.nPressPosInPix = (int) sMouseActionMmsTracks.nPressPosInPix;
+					sMouseActionTrackNotification.nPressPosInPix = sMouseActionMmsTracks.nPressPosInPix;
 					sMouseActionTrackNotification.nPressPosInMs = sMouseActionMmsTracks.nPressPosInMs;
 					if(TracksBoardMouseNotification != null)
 						TracksBoardMouseNotification(this, sMouseActionTrackNotification);
@@ -972,7 +971,7 @@ namespace AudioSoundEditor
 
 					TracksBoardItemClickEventArgs sEvtTracksBoardItemClick = new TracksBoardItemClickEventArgs();
 					sEvtTracksBoardItemClick.nButton = (enumMouseButtons) sMouseActionMmsTracksClick.nAction;
-					sEvtTracksBoardItemClick.nUniqueID = (int) sMouseActionMmsTracksClick.nUniqueIdGraphItem;
+					sEvtTracksBoardItemClick.nUniqueID = sMouseActionMmsTracksClick.nUniqueIdGraphItem;
 					sEvtTracksBoardItemClick.nPressPosInMs = sMouseActionMmsTracksClick.nPressPosInMs;
 					if(TracksBoardItemClick != null)
 						TracksBoardItemClick(this, sEvtTracksBoardItemClick);
@@ -987,7 +986,7 @@ namespace AudioSoundEditor
 
 					TracksBoardItemClickEventArgs sEvtTracksBoardItemDblClick = new TracksBoardItemClickEventArgs();
 					sEvtTracksBoardItemDblClick.nButton = (enumMouseButtons) sMouseActionMmsTracksDblClick.nAction;
-					sEvtTracksBoardItemDblClick.nUniqueID = (int) sMouseActionMmsTracksDblClick.nUniqueIdGraphItem;
+					sEvtTracksBoardItemDblClick.nUniqueID = sMouseActionMmsTracksDblClick.nUniqueIdGraphItem;
 					sEvtTracksBoardItemDblClick.nPressPosInMs = sMouseActionMmsTracksDblClick.nPressPosInMs;
 					if(TracksBoardItemDblClick != null)
 						TracksBoardItemDblClick(this, sEvtTracksBoardItemDblClick);
@@ -1019,15 +1018,15 @@ namespace AudioSoundEditor
 						break;
 
 						case enumErrorCodes.ERR_DOWNLOADER_CONNECTION_TIMEOUT:
-							sEvtDownloaderSessionFailed.nExceptionCause = (short) 0;
+							sEvtDownloaderSessionFailed.nExceptionCause = 0;
 						break;
 
 						case enumErrorCodes.ERR_DOWNLOADER_DATA_TIMEOUT:
-							sEvtDownloaderSessionFailed.nExceptionCause = (short) 0;
+							sEvtDownloaderSessionFailed.nExceptionCause = 0;
 						break;
 
 						default:
-							sEvtDownloaderSessionFailed.nExceptionCause = (short) 0;
+							sEvtDownloaderSessionFailed.nExceptionCause = 0;
 							// Any other code is handled as a whole 32-bit system error carried in
 							// lParam.
 							bWin32ErrorTreatmentFlag = true;
@@ -1037,7 +1036,7 @@ namespace AudioSoundEditor
 					if(bWin32ErrorTreatmentFlag == true)
 					{
 						// Here the full lParam is taken, not just the low word.
-						sEvtDownloaderSessionFailed.nWinSdkErrorCode = (int)nLParam;
+						sEvtDownloaderSessionFailed.nWinSdkErrorCode = nLParam;
 						switch ((uint)sEvtDownloaderSessionFailed.nWinSdkErrorCode)
 						{
 							// An aborted operation is reported as DownloaderSessionStopped instead

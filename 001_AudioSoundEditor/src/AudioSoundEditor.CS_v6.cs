@@ -436,7 +436,7 @@ namespace AudioSoundEditor {
 		/// EditorXxx calls.
 		/// </summary>
 		public enumErrorCodes UseThreadsInSyncMode(bool bUseThreadsInSyncMode) {
-			m_errorLast = (enumErrorCodes) this.DJ.EditorDisableSecondaryThreads((short) this.m_nEditorIndex, bUseThreadsInSyncMode);
+			m_errorLast = (enumErrorCodes) this.DJ.EditorDisableSecondaryThreads(this.m_nEditorIndex, bUseThreadsInSyncMode);
 			return m_errorLast;
 		}
 

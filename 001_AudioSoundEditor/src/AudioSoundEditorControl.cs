@@ -109,8 +109,8 @@ namespace AudioSoundEditor
                 // becomes R=0x12, G=0x34, B=0x56.
                 color = Color.FromArgb(255,
                                         (color32 & 0x000000FF),
-                                        (int)((int)((UInt32)(color32 & 0x0000FF00) >> 8)),
-                                        (int)((int)((UInt32)(color32 & 0x00FF0000) >> 16)));
+                                        (int)((UInt32)(color32 & 0x0000FF00) >> 8),
+                                        (int)((UInt32)(color32 & 0x00FF0000) >> 16));
             }
         }
 
@@ -482,7 +482,7 @@ namespace AudioSoundEditor
             if (nRetval == 0)
             {
                 m_errorLast = enumErrorCodes.ERR_NOERROR;
-                string formattedTime = new String(wcBufferOut);;
+                string formattedTime = new String(wcBufferOut);
                 return formattedTime.TrimEnd('\0').Trim();
             }
             m_errorLast = (enumErrorCodes)nRetval;
@@ -500,7 +500,7 @@ namespace AudioSoundEditor
             if (nRetval == 0)
             {
                 m_errorLast = enumErrorCodes.ERR_NOERROR;
-                string formattedTime = new String(wcBufferOut);;
+                string formattedTime = new String(wcBufferOut);
                 return formattedTime.TrimEnd('\0').Trim();
             }
             m_errorLast = (enumErrorCodes)nRetval;
@@ -524,7 +524,7 @@ namespace AudioSoundEditor
 	        if (nRetval == 0)
 	        {
 		        m_errorLast = enumErrorCodes.ERR_NOERROR;
-		        string formattedTime = new String(wcBufferOut);;
+		        string formattedTime = new String(wcBufferOut);
                 return formattedTime.TrimEnd('\0').Trim();
             }
 	

@@ -2270,7 +2270,7 @@ namespace AudioSoundEditor
             short[] pBufferMax, int nBufferLength)
         {
             m_editor.m_errorLast = (enumErrorCodes)m_editor.DJ.GetSoundWaveformPeakLevelsForRange((short)(m_editor.m_nEditorIndex + 2000),
-                nChannel, nStartPos, nEndPos, (bValueInPerc == true ? true : false), pBufferMin, pBufferMax, nBufferLength);
+                nChannel, nStartPos, nEndPos, bValueInPerc, pBufferMin, pBufferMax, nBufferLength);
 
             return m_editor.m_errorLast;
         }
