@@ -43,7 +43,7 @@ Implements ICloneable
         ' an empty "" argument.
         Syntax = "{auto} {switches} ""{in}"""
         Directory = My.Settings.PostBuildWorkingDir(0)
-        Functions = DirectCast(DeepCopyStringCollection(My.Settings.commonCLIfunctions), StringCollection)
+        Functions = DeepCopyStringCollection(My.Settings.commonCLIfunctions)
         Program = ""
         Switches = ""
         Wait = True
@@ -372,7 +372,7 @@ Implements ICloneable
             Return _functions
         End Get
         Set(ByVal value As System.Collections.Specialized.StringCollection)
-            _functions = DirectCast(DeepCopyStringCollection(value), StringCollection)
+            _functions = DeepCopyStringCollection(value)
         End Set
     End Property
 

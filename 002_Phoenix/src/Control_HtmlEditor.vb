@@ -1,7 +1,7 @@
 Public Class Control_HtmlEditor
     Public Event KeyPressed(ByVal e As AxrmpHTML.__HTMLed_ASCIIKeyPressEvent)
     Public Event TitleBoxChanged()
-    Private Sub _test( _
+    Private Sub _forwardkeypress( _
             ByVal sender As Object, _
             ByVal e As AxrmpHTML.__HTMLed_ASCIIKeyPressEvent _
             ) 

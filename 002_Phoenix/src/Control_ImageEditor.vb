@@ -304,7 +304,7 @@ Public Class Control_ImageEditor
 
         End Try
     End Sub
-    Private Sub _dithertest(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbApplyColorReduction.ItemClick
+    Private Sub _applycolorreduction(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbApplyColorReduction.ItemClick
         'reduce the colors in the image to 16 colors of the selected palette
         Viewer.Undos.Add("dither", True)
         Dim initialcolors(15) As System.Drawing.Color
@@ -313,16 +313,16 @@ Public Class Control_ImageEditor
             ' The filter name maps to a number: None is 0, Floyd-Steinberg is 1, Burkes is 2 and
             ' Jarvis is 3. Exit Try stops at the first match. Any failure reading the list leaves
             ' 0, which means no error diffusion.
-            Dim tmp As String = Me.biFilterNames.Strings.Item(Me.biFilterNames.ItemIndex).ToLower
-            If tmp.Contains("floyd") Then
+            Dim filterName As String = Me.biFilterNames.Strings.Item(Me.biFilterNames.ItemIndex).ToLower
+            If filterName.Contains("floyd") Then
                 fstype = 1
                 Exit Try
             End If
-            If tmp.Contains("burkes") Then
+            If filterName.Contains("burkes") Then
                 fstype = 2
                 Exit Try
             End If
-            If tmp.Contains("jarvis") Then
+            If filterName.Contains("jarvis") Then
                 fstype = 3
                 Exit Try
             End If
@@ -423,7 +423,7 @@ Public Class Control_ImageEditor
         RaiseEvent SetModified(True)
     End Sub
 
-    Private Sub _viewfit(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbNoFit.ItemClick
+    Private Sub _nofit(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbNoFit.ItemClick
         ' Shows image pixels one to one, which is where dither patterns are visible.
         Viewer.SetZoomMode(AutoZoomMode.None)
     End Sub

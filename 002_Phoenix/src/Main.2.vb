@@ -53,7 +53,7 @@ Partial Public Class Main
 
     Sub MainFormLoading(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        AddHandler AppDomain.CurrentDomain.UnhandledException, AddressOf MyHandler
+        AddHandler AppDomain.CurrentDomain.UnhandledException, AddressOf UnhandledExceptionHandler
         AddHandler Globals.GlobalEventing.LoadOnlineProjectEventRaised, AddressOf LoadOnlineProject
 
         ' The return value is not used here. The call only sets the enabled state of the

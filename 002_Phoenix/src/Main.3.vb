@@ -426,13 +426,13 @@ Partial Public Class Main
     ''' drive root such as "C:\" gives Nothing, not the fallback.
     ''' </summary>
     Public Function GetParentFolderOrDefault(pth As String, fallback As String) As String
-        Dim ppp As String = fallback
+        Dim folder As String = fallback
         If isUrl(pth) Then
-            ppp = fallback
+            folder = fallback
         ElseIf IO.Path.IsPathRooted(pth) Then
-            ppp = IO.Path.GetDirectoryName(pth)
+            folder = IO.Path.GetDirectoryName(pth)
         End If
-        Return ppp
+        Return folder
     End Function
 #End Region
 
@@ -458,7 +458,7 @@ Partial Public Class Main
     ''' SaveSettings each have their own Try so that a failure in the first still lets the second
     ''' run.
     ''' </summary>
-    Public Sub MyHandler(ByVal sender As Object, ByVal args As UnhandledExceptionEventArgs)
+    Public Sub UnhandledExceptionHandler(ByVal sender As Object, ByVal args As UnhandledExceptionEventArgs)
         Try
             Windows.Forms.Cursor.Current = Cursors.Default
         Catch ex As Exception
@@ -562,7 +562,7 @@ Partial Public Class Main
         Dim group As NavBarGroup
         For Each aec As String In AvailableEditorClasses
             group = FileNav.Groups.Add()
-            group.Caption = aec.ToString
+            group.Caption = aec
             group.GroupStyle = NavBarGroupStyle.LargeIconsText
             group.Expanded = True
 

@@ -456,12 +456,12 @@ Partial Public Class Main
 
                     If specs.PreloadEditor Then
                         'create the editor form from the navbar item and add it to the collection
-                        Dim e As SubClass_MyBase
-                        e = CreateEditorBySpecs(specs)
+                        Dim editor As SubClass_MyBase
+                        editor = CreateEditorBySpecs(specs)
 
-                        If e.Load(specs.DocPath) Then
-                            specs.NavBarItem = AddFileToNavBar(specs.ClassName, e.DocName)
-                            specs.EditorForm = AddEditorForm(e)
+                        If editor.Load(specs.DocPath) Then
+                            specs.NavBarItem = AddFileToNavBar(specs.ClassName, editor.DocName)
+                            specs.EditorForm = AddEditorForm(editor)
                         End If
                     Else
                         specs.NavBarItem = AddFileToNavBar(specs.ClassName, System.IO.Path.GetFileName(specs.DocPath))
@@ -487,10 +487,10 @@ Partial Public Class Main
     Private Sub CreateSolution(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles appmenu_NewProject.ItemClick
 
         Dialog_CreateProject.NewProjectType.EditValue = "App"
-        Dim DialogResult As DialogResult
-        DialogResult = Dialog_CreateProject.ShowDialog()
+        Dim result As DialogResult
+        result = Dialog_CreateProject.ShowDialog()
 
-        Select Case DialogResult
+        Select Case result
             Case Windows.Forms.DialogResult.OK
                 'close the current project/solution and create a new one
                 CloseSolution()

@@ -295,39 +295,39 @@ Partial Public Class Main
         Return ef
     End Function
 
-    Private Sub PageSetup(ByVal e As SubClass_MyBase)
+    Private Sub PageSetup(ByVal editor As SubClass_MyBase)
         Try
-            e.PageSetupDialog()
+            editor.PageSetupDialog()
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Sub Print(ByVal e As SubClass_MyBase)
+    Private Sub Print(ByVal editor As SubClass_MyBase)
         Try
-            e.PrintDialog()
+            editor.PrintDialog()
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Sub PrintPreview(ByVal e As SubClass_MyBase)
+    Private Sub PrintPreview(ByVal editor As SubClass_MyBase)
         Try
-            e.PrintPreviewDialog()
+            editor.PrintPreviewDialog()
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Sub SaveFile(ByVal e As SubClass_MyBase)
+    Private Sub SaveFile(ByVal editor As SubClass_MyBase)
         Try
-            e.Save()
+            editor.Save()
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Sub SaveAs(ByVal e As SubClass_MyBase)
+    Private Sub SaveAs(ByVal editor As SubClass_MyBase)
         Try
-            If e.SaveAs Then
+            If editor.SaveAs Then
                 FetchAllSpecs()
-                UpdateDocNameIndicators(e)
+                UpdateDocNameIndicators(editor)
             End If
         Catch ex As Exception
         End Try

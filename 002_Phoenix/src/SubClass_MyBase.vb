@@ -44,14 +44,12 @@ Public MustInherit Class SubClass_MyBase
     ''' </summary>
     Public Function GetTargetFolder(ByVal path As String) As String
 
-        Dim Answer As String
-        Dim ProjectsFolder As String = Globals.ProjectsFolder
+        Dim fallbackFolder As String = Globals.ProjectsFolder
         If Project IsNot Nothing Then
-            ProjectsFolder = Project.SolutionFolder
+            fallbackFolder = Project.SolutionFolder
         End If
 
-        Answer = Main.GetParentFolderOrDefault(path, ProjectsFolder)
-        Return Answer
+        Return Main.GetParentFolderOrDefault(path, fallbackFolder)
     End Function
 
 #End Region
@@ -360,8 +358,7 @@ Public MustInherit Class SubClass_MyBase
     Public Overridable ReadOnly Property DocName As String
         Get
             ' _DocName is never used; this getter is the only source of the name.
-            Dim Answer As String = IO.Path.GetFileName(_DocPath)
-            Return Answer
+            Return IO.Path.GetFileName(_DocPath)
         End Get
     End Property
 

@@ -43,7 +43,7 @@ Public Class SuperClass_Audio
     ''' Keeps both displays filling their panels. The scroller is addressed through
     ''' m_hWndWaveformScroller, so this depends on the handle captured in New.
     ''' </summary>
-    Private Sub test(sender As Object, e As EventArgs) Handles editor.SizeChanged
+    Private Sub editor_SizeChanged(sender As Object, e As EventArgs) Handles editor.SizeChanged
         editor.AudioSoundEditor1.DisplayWaveformAnalyzer.Move(0, 0, editor.PanelWaveformAnalyzer.Width - 0, editor.PanelWaveformAnalyzer.Height - 0)
         editor.AudioSoundEditor1.DisplayWaveformScroller.Move(m_hWndWaveformScroller, 0, 0, editor.PanelWaveformScroller.Width - 0, editor.PanelWaveformScroller.Height - 0)
     End Sub
@@ -80,7 +80,7 @@ Public Class SuperClass_Audio
 
         ' Reading the panel's Handle makes WinForms create the window if it does not exist yet, so
         ' the analyzer always gets a real parent window here.
-        editor.AudioSoundEditor1.DisplayWaveformAnalyzer.Create(editor.PanelWaveformAnalyzer.Handle, 0, 0, CInt(editor.PanelWaveformAnalyzer.Width), CInt(editor.PanelWaveformAnalyzer.Height))
+        editor.AudioSoundEditor1.DisplayWaveformAnalyzer.Create(editor.PanelWaveformAnalyzer.Handle, 0, 0, editor.PanelWaveformAnalyzer.Width, editor.PanelWaveformAnalyzer.Height)
         editor.AudioSoundEditor1.DisplayWaveformAnalyzer.EnableScrollbarsDuringPlayback(True)
 
         Dim WA_General As New AudioSoundEditor.WANALYZER_GENERAL_SETTINGS
@@ -110,7 +110,7 @@ Public Class SuperClass_Audio
         '                                                               Waveform Scroller (for big WAV) - Configuration
         '****************************************************************************************************************************************************************************************
 
-        m_hWndWaveformScroller = editor.AudioSoundEditor1.DisplayWaveformScroller.Create(editor.PanelWaveformScroller.Handle, 0, 0, CInt(editor.PanelWaveformScroller.Width), CInt(editor.PanelWaveformScroller.Height))
+        m_hWndWaveformScroller = editor.AudioSoundEditor1.DisplayWaveformScroller.Create(editor.PanelWaveformScroller.Handle, 0, 0, editor.PanelWaveformScroller.Width, editor.PanelWaveformScroller.Height)
         editor.AudioSoundEditor1.DisplayWaveformScroller.SetViewLength(m_hWndWaveformScroller, 20000)
 
         Dim ScrollerSettings As New AudioSoundEditor.WSCROLLER_SETTINGS
@@ -387,10 +387,10 @@ Public Class SuperClass_Audio
             ' and drawn at the page origin. Any part of the editor outside that area is not
             ' printed.
             Dim ControlBitmap As New Bitmap(1000, 1000, e.Graphics)
-            Dim ServerRectangle As Rectangle
-            ServerRectangle = New System.Drawing.Rectangle(New System.Drawing.Point(0, 0), New System.Drawing.Size(1000, 1000))
-            editor.DrawToBitmap(ControlBitmap, ServerRectangle)
-            .DrawImage(ControlBitmap, ServerRectangle)
+            Dim CaptureRectangle As Rectangle
+            CaptureRectangle = New System.Drawing.Rectangle(New System.Drawing.Point(0, 0), New System.Drawing.Size(1000, 1000))
+            editor.DrawToBitmap(ControlBitmap, CaptureRectangle)
+            .DrawImage(ControlBitmap, CaptureRectangle)
 
             .Dispose()
 

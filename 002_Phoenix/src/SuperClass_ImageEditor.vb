@@ -21,7 +21,7 @@ Public Class SuperClass_ImageEditor
     ''' <summary>
     ''' Reused for Copy. Paste replaces it with the clipboard's own data object.
     ''' </summary>
-    Private x As New DataObject
+    Private clipboardData As New DataObject
 
     Public Overrides ReadOnly Property Control() As System.Windows.Forms.Control
         Get
@@ -68,17 +68,17 @@ Public Class SuperClass_ImageEditor
     Public Overrides Sub CopySelection()
         ' The whole image is copied, not a selection. Passing False for autoConvert stores it
         ' under the Bitmap format only.
-        x.SetData(DataFormats.Bitmap, False, editor.Viewer.Image)
+        clipboardData.SetData(DataFormats.Bitmap, False, editor.Viewer.Image)
 
-        Clipboard.SetDataObject(x)
+        Clipboard.SetDataObject(clipboardData)
 
         MyBase.CopySelection()
     End Sub
 
     Public Overrides Sub PasteSelection()
         If Clipboard.ContainsImage() Then
-            x = CType(Clipboard.GetDataObject, DataObject)
-            Dim image As AtalaImage = CType(x.GetData(DataFormats.Bitmap), AtalaImage)
+            clipboardData = CType(Clipboard.GetDataObject, DataObject)
+            Dim image As AtalaImage = CType(clipboardData.GetData(DataFormats.Bitmap), AtalaImage)
             editor.Viewer.Image = image
         End If
         MyBase.PasteSelection()
@@ -137,11 +137,11 @@ Public Class SuperClass_ImageEditor
         Dim RetValue As Boolean = True
         If DocChanged Then
             Dim msg As String = DocPath
-            Dim x As MsgBoxResult = CType(MessageBox.Show(msg, "Save changes to this file?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question), MsgBoxResult)
-            If x = MsgBoxResult.Cancel Then
+            Dim result As MsgBoxResult = CType(MessageBox.Show(msg, "Save changes to this file?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question), MsgBoxResult)
+            If result = MsgBoxResult.Cancel Then
                 Return False
             Else
-                If x = MsgBoxResult.Yes Then
+                If result = MsgBoxResult.Yes Then
                     Save()
                 End If
             End If

@@ -211,15 +211,15 @@ Public Class SuperClass_LinuxSource
     End Function
     Public Overrides Function SaveAs() As Boolean
         Dim startFolder As String = GetTargetFolder(Me.DocPath)
-        Dim msg As String = "Save Source Code (" & Me.DocPath & ") As: "
+        Dim title As String = "Save Source Code (" & Me.DocPath & ") As: "
         ' AddExtension appends ".src", the first filter, when the user types a name without an
         ' extension.
-        Dim ext As String = "Source Code|*.src|Source Code|*.*"
+        Dim filter As String = "Source Code|*.src|Source Code|*.*"
         Using dialog As New System.Windows.Forms.SaveFileDialog With { _
                 .AddExtension = True, _
-                .Filter = ext, _
+                .Filter = filter, _
                 .InitialDirectory = startFolder, _
-                .Title = msg, _
+                .Title = title, _
                 .FileName = System.IO.Path.GetFileName(Me.DocPath)}
             ' If the dialog is cancelled, DocPath is unchanged and nothing is written.
             If dialog.ShowDialog() = Windows.Forms.DialogResult.OK Then

@@ -274,7 +274,7 @@ Public Class SuperClass_MacSource
   ' Double-clicking in the gutter will add a bookmark
   Private Sub sedit_gutter(ByVal sender As Object, ByVal e As EventArgs)
     'Convert double-click coordinates to client coordinates.
-    Dim pointScreen As Point = editor.syntaxedit.PointToClient(System.Windows.Forms.Control.MousePosition)
+    Dim pointClient As Point = editor.syntaxedit.PointToClient(System.Windows.Forms.Control.MousePosition)
     Dim objHitTestInfo As New HitTestInfo()
     If (Not (objHitTestInfo.HitTest & HitTest.Gutter)) <> 0 Then
       'Toggles the bookmark.
@@ -287,7 +287,7 @@ Public Class SuperClass_MacSource
 #Region "    SUPERCLASS: CLOSE"
 
   Public Overrides Function CloseProperly() As Boolean
-    Dim r As Boolean = True
+    Dim okToClose As Boolean = True
 
     If DocChanged Then
       Dim u As String = DocPath
@@ -295,20 +295,20 @@ Public Class SuperClass_MacSource
       ' This compares a DialogResult with MsgBoxResult values. It works because Cancel (2) and Yes
       ' (6) share the same numbers in both enums.
       If result = MsgBoxResult.Cancel Then
-        r = False
+        okToClose = False
       ElseIf result = MsgBoxResult.Yes Then
         Save()
       End If
 
     End If
     ' Cancel keeps the document open and the editor alive. Yes and No both dispose it.
-    If r Then
+    If okToClose Then
       Try
         editor.Dispose()
       Catch ex As Exception
       End Try
     End If
-    Return r
+    Return okToClose
   End Function
 
 #End Region

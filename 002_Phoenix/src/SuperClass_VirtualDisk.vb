@@ -139,11 +139,11 @@ Public Class SuperClass_VirtualDisk
 
     Public Overrides Function SaveAs() As Boolean
         Dim targ As String = GetTargetFolder(DocPath)
-        Dim ext As String = "Virtual Disk|*.dsk|Virtual Disk|*.*"
+        Dim filter As String = "Virtual Disk|*.dsk|Virtual Disk|*.*"
         Dim title As String = "Save File (" & DocPath & ") As: "
-        Using mydia As New SaveFileDialog With {.AddExtension = True, .Filter = ext, .InitialDirectory = targ, .Title = title, .FileName = IO.Path.GetFileName(DocPath)}
-            Dim msgbox As DialogResult = mydia.ShowDialog
-            If msgbox = Windows.Forms.DialogResult.OK Then
+        Using mydia As New SaveFileDialog With {.AddExtension = True, .Filter = filter, .InitialDirectory = targ, .Title = title, .FileName = IO.Path.GetFileName(DocPath)}
+            Dim result As DialogResult = mydia.ShowDialog
+            If result = Windows.Forms.DialogResult.OK Then
                 ' DocPath must change before Save so the specs file is written beside the new
                 ' name.
                 DocPath = mydia.FileName

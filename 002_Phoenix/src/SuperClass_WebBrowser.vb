@@ -35,7 +35,7 @@ Public Class SuperClass_WebBrowser
     End Sub
 
     Public Sub navigating(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles thecontrol.Navigating
-        Dim newloc As String = e.Url.AbsoluteUri.ToString
+        Dim newloc As String = e.Url.AbsoluteUri
         ' The match is case-sensitive, so only lower-case ".phx" links are diverted to the project
         ' loader.
         If newloc.EndsWith(".phx") Then
@@ -49,13 +49,13 @@ Public Class SuperClass_WebBrowser
         UpdateTitles()
     End Sub
     Function FixLocalUrl(ByVal path As String) As String
-        Dim stringy As String = path
+        Dim url As String = path
         ' Only file URLs are changed; http and other schemes pass through unchanged.
-        If stringy.StartsWith("file:///") Then
-            stringy = stringy.Remove(0, 8)
-            stringy = stringy.Replace("/", "\")
+        If url.StartsWith("file:///") Then
+            url = url.Remove(0, 8)
+            url = url.Replace("/", "\")
         End If
-        Return stringy
+        Return url
     End Function
 
 
