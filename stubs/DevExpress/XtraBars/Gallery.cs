@@ -197,15 +197,15 @@ namespace DevExpress.XtraBars.Ribbon
         {
             get
             {
-                int text = 0;
-                bool images = false;
+                int widestCaption = 0;
+                bool anyImage = false;
                 foreach (var g in Gallery.Groups)
                     foreach (var i in g.Items)
                     {
-                        images |= Gallery.ImageOf(i) != null;
-                        text = Math.Max(text, TextRenderer.MeasureText(i.Caption ?? "", Font).Width);
+                        anyImage |= Gallery.ImageOf(i) != null;
+                        widestCaption = Math.Max(widestCaption, TextRenderer.MeasureText(i.Caption ?? "", Font).Width);
                     }
-                if (!images) return new Size(Math.Min(text, 160) + 12, Font.Height + 10);
+                if (!anyImage) return new Size(Math.Min(widestCaption, 160) + 12, Font.Height + 10);
                 return ShowText
                     ? new Size(Math.Max(Gallery.ImageSize.Width, 64) + 8, Gallery.ImageSize.Height + 10 + Font.Height)
                     : Gallery.ImageSize + new Size(8, 8);
