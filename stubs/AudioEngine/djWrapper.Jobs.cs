@@ -68,25 +68,25 @@ namespace JalteBex
             short nError;
             return Loaded(nEditor, out nError) == null ? nError : Ed(nEditor).silences.Count;
         }
-        public short EditorSilenceDetectionGetPortion(short nEditor, int arg1, ref int nPortionBegin, ref int nPortionEnd)
+        public short EditorSilenceDetectionGetPortion(short nEditor, int nIndex, ref int nPortionBegin, ref int nPortionEnd)
         {
             int nCount = EditorSilenceDetectionGetPortionsNum(nEditor);
             if (nCount < 0)
                 return (short)nCount;
-            if (arg1 < 0 || arg1 >= nCount)
+            if (nIndex < 0 || nIndex >= nCount)
                 return Fail(enumErrorCodes.ERR_INVALID_PARAMETER);
-            nPortionBegin = Ed(nEditor).silences[arg1][0];
-            nPortionEnd = Ed(nEditor).silences[arg1][1];
+            nPortionBegin = Ed(nEditor).silences[nIndex][0];
+            nPortionEnd = Ed(nEditor).silences[nIndex][1];
             return 0;
         }
 
         // append/mix automation
-        public short AppendAutomationItemAddFromFile(short nEditor, string strPathname, bool arg2, short arg3, bool arg4, int arg5, int arg6, int nStartPosition, int nEndPosition, float fVolume)
-            => AddItem(nEditor, Ed(nEditor)?.appendItems, ReadFile(strPathname, arg2, arg3, arg4, arg5, arg6), nStartPosition, nEndPosition, fVolume, 0);
+        public short AppendAutomationItemAddFromFile(short nEditor, string strPathname, bool bRaw, short nEncodeMode, bool bBigEndian, int nFrequency, int nChannels, int nStartPosition, int nEndPosition, float fVolume)
+            => AddItem(nEditor, Ed(nEditor)?.appendItems, ReadFile(strPathname, bRaw, nEncodeMode, bBigEndian, nFrequency, nChannels), nStartPosition, nEndPosition, fVolume, 0);
         public short AppendAutomationItemAddFromEditingSession(short nEditor, int hWndEditorCtrl, int nStartPosition, int nEndPosition, float fVolume)
             => AddItem(nEditor, Ed(nEditor)?.appendItems, Session(hWndEditorCtrl), nStartPosition, nEndPosition, fVolume, 0);
-        public short MixAutomationItemAddFromFile(short nEditor, string strPathname, bool arg2, short arg3, bool arg4, int arg5, int arg6, int nStartPosition, int nEndPosition, float fVolume, int nMixPosition)
-            => AddItem(nEditor, Ed(nEditor)?.mixItems, ReadFile(strPathname, arg2, arg3, arg4, arg5, arg6), nStartPosition, nEndPosition, fVolume, nMixPosition);
+        public short MixAutomationItemAddFromFile(short nEditor, string strPathname, bool bRaw, short nEncodeMode, bool bBigEndian, int nFrequency, int nChannels, int nStartPosition, int nEndPosition, float fVolume, int nMixPosition)
+            => AddItem(nEditor, Ed(nEditor)?.mixItems, ReadFile(strPathname, bRaw, nEncodeMode, bBigEndian, nFrequency, nChannels), nStartPosition, nEndPosition, fVolume, nMixPosition);
         public short MixAutomationItemAddFromEditingSession(short nEditor, int hWndEditorCtrl, int nStartPosition, int nEndPosition, float fVolume, int nMixPosition)
             => AddItem(nEditor, Ed(nEditor)?.mixItems, Session(hWndEditorCtrl), nStartPosition, nEndPosition, fVolume, nMixPosition);
         public short AppendAutomationItemAddFromRecordingSession(short nEditor, int hWndRecorderCtrl, int nStartPosition, int nEndPosition, float fVolume) => NA;
@@ -233,9 +233,10 @@ namespace JalteBex
         /// Converts one file (or, for an empty pathname, every file of the batch list) to the format of
         /// the encoding settings, resampled and with the effects set, into the destination folder (or
         /// the source's) as prefix + name + the format's (or the custom) extension. The samples range
-        /// is arg7..arg8 (ms; -1: to the end). A RAW source is read with the RAW parameters given.
+        /// is nStartPosition..nEndPosition (ms; -1: to the end). A RAW source is read with the RAW
+        /// parameters given.
         /// </summary>
-        public short EditorRequestConvertToFile(short nEditor, string strSourcePathname, bool arg2, short arg3, bool arg4, int arg5, int arg6, int arg7, int arg8)
+        public short EditorRequestConvertToFile(short nEditor, string strSourcePathname, bool bRaw, short nEncodeMode, bool bBigEndian, int nFrequency, int nChannels, int nStartPosition, int nEndPosition)
         {
             Editor e = Ed(nEditor);
             if (e == null)
@@ -247,12 +248,12 @@ namespace JalteBex
             for (int n = 0; n < files.Count; n++)
             {
                 Post(e, DjMessages.UM_SOUND_CONVERT_STARTED, 0, n);
-                Sound s = ReadFile(files[n], arg2, arg3, arg4, arg5, arg6);
+                Sound s = ReadFile(files[n], bRaw, nEncodeMode, bBigEndian, nFrequency, nChannels);
                 short nResult = s == null ? Fail(File.Exists(files[n]) ? enumErrorCodes.ERR_UNSUPPORTED_FORMAT : enumErrorCodes.ERR_FILE_NOT_FOUND)
-                    : arg7 < 0 || arg7 > s.DurationMs || arg8 >= 0 && (arg8 <= arg7 || arg8 > s.DurationMs) ? Fail(enumErrorCodes.ERR_INVALID_PARAMETER) : (short)0;
+                    : nStartPosition < 0 || nStartPosition > s.DurationMs || nEndPosition >= 0 && (nEndPosition <= nStartPosition || nEndPosition > s.DurationMs) ? Fail(enumErrorCodes.ERR_INVALID_PARAMETER) : (short)0;
                 if (nResult == 0)
                 {
-                    s = Convert(s, s.ToSamples(arg7), arg8 < 0 ? s.Length : s.ToSamples(arg8),
+                    s = Convert(s, s.ToSamples(nStartPosition), nEndPosition < 0 ? s.Length : s.ToSamples(nEndPosition),
                         e.nConvertFrequency > 0 ? e.nConvertFrequency : s.nFrequency, e.nConvertChannels > 0 ? e.nConvertChannels : s.data.Length);
                     Effects(s, e.bConvertDcRemoval, e.bConvertNormalize ? e.fConvertLevelPerc / 100 : 0);
                     string strExtension = e.strConvertExtension != "" ? e.strConvertExtension : e.nFormat == (short)enumSaveFormats.SAVE_RAW ? "raw" : "wav";
