@@ -220,11 +220,11 @@ namespace JalteBex
             return Set(nEditor, 0, e => e.convertFiles.AddRange(files));
         }
         public int EditorConvertAutomationGetFilesCount(short nEditor) => Ed(nEditor) == null ? Fail(enumErrorCodes.ERR_NOT_INITIALIZED) : Ed(nEditor).convertFiles.Count;
-        public int EditorConvertAutomationGetFile(short nEditor, int nIndex, char[] pPath, int arg3)
+        public int EditorConvertAutomationGetFile(short nEditor, int nIndex, char[] pPath, int nBufferLength)
         {
             if (Ed(nEditor) == null)
                 return Fail(enumErrorCodes.ERR_NOT_INITIALIZED);
-            return nIndex < 0 || nIndex >= Ed(nEditor).convertFiles.Count ? Fail(enumErrorCodes.ERR_INVALID_PARAMETER) : Text(Ed(nEditor).convertFiles[nIndex], pPath, arg3);
+            return nIndex < 0 || nIndex >= Ed(nEditor).convertFiles.Count ? Fail(enumErrorCodes.ERR_INVALID_PARAMETER) : Text(Ed(nEditor).convertFiles[nIndex], pPath, nBufferLength);
         }
         public short EditorConvertAutomationResetFiles(short nEditor) => Set(nEditor, 0, e => e.convertFiles.Clear());
         public short EditorCancelConvertToFile(short nEditor) => NA;

@@ -167,9 +167,9 @@ namespace JalteBex
 
         // output devices: one silent output
         public int GetOutputsCount() => s_bOutputs ? 1 : 0;
-        public uint GetOutputDescDotNet(short nOutputIndex, char[] pDevice, int arg2)
+        public uint GetOutputDescDotNet(short nOutputIndex, char[] pDevice, int nBufferLength)
         {
-            return unchecked((uint)(nOutputIndex == 0 && s_bOutputs ? Text("Silent output (no sound device)", pDevice, arg2) : Fail(enumErrorCodes.ERR_INVALID_PARAMETER)));
+            return unchecked((uint)(nOutputIndex == 0 && s_bOutputs ? Text("Silent output (no sound device)", pDevice, nBufferLength) : Fail(enumErrorCodes.ERR_INVALID_PARAMETER)));
         }
         public short GetOutputDevice(short nPlayerId) => Ed(nPlayerId) == null ? Fail(enumErrorCodes.ERR_NOT_INITIALIZED) : Ed(nPlayerId).nOutput;
         public short ChangeOutputDevice(short nPlayerId, short nOutputIndex)

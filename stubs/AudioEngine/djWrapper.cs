@@ -149,9 +149,9 @@ namespace JalteBex
             return nEditor;
         }
         public void LinkEditorToPlayer(short nEditor, short nPlayer) { }
-        public void RemoveAllocatedPlayers(short nPlayer, int arg1)
+        public void RemoveAllocatedPlayers(short nPlayer, int nCount)
         {
-            for (int n = nPlayer; n < nPlayer + arg1 && Ed((short)n) != null; n++)
+            for (int n = nPlayer; n < nPlayer + nCount && Ed((short)n) != null; n++)
             {
                 EditorStopSound((short)n);
                 Ed((short)n).bPlayer = false;
@@ -220,9 +220,9 @@ namespace JalteBex
             stream.CopyTo(m);
             return Load(nEditor, () => ReadWav(m.GetBuffer(), (int)m.Length));
         }
-        public short EditorLoadSoundFromEditingSession(short nEditor, int arg1)
+        public short EditorLoadSoundFromEditingSession(short nEditor, int hWndEditorCtrl)
         {
-            Editor source = s_editors.Find(x => x != null && x.hWnd.ToInt32() == arg1);
+            Editor source = s_editors.Find(x => x != null && x.hWnd.ToInt32() == hWndEditorCtrl);
             return source == null ? Fail(enumErrorCodes.ERR_INVALID_WINDOW) : source.sound == null ? Fail(enumErrorCodes.ERR_SOUND_NOT_AVAILABLE) : Load(nEditor, () => source.sound);
         }
         public short EditorLoadSoundFromApiEditingSession(short nEditor, short nEditorInstanceId)
@@ -384,14 +384,14 @@ namespace JalteBex
             return s == null ? nError : s.DurationMs;
         }
         public uint GetSoundDuration(short nWParam) => unchecked((uint)EditorGetSoundDuration(nWParam));
-        public int GetFileNumericInfo(short nPlayerId, int arg1)
+        public int GetFileNumericInfo(short nPlayerId, int nInfo)
         {
             short nError;
             Sound s = Loaded(nPlayerId, out nError);
             if (s == null)
                 return nError;
             // 0: channels, 1: frequency, 20: bits per sample
-            switch (arg1)
+            switch (nInfo)
             {
                 case 0: return s.data.Length;
                 case 1: return s.nFrequency;
@@ -399,23 +399,23 @@ namespace JalteBex
             }
             return Fail(enumErrorCodes.ERR_INVALID_PARAMETER);
         }
-        public uint GetFormattedTime(int arg0, uint nTimeInMs, char[] wcBufferOut, int arg3, bool bShowHour, bool bShowMs)
+        public uint GetFormattedTime(int arg0, uint nTimeInMs, char[] wcBufferOut, int nBufferLength, bool bShowHour, bool bShowMs)
         {
-            return unchecked((uint)GetFormattedTimeFromMs(nTimeInMs, wcBufferOut, arg3, bShowHour, bShowMs));
+            return unchecked((uint)GetFormattedTimeFromMs(nTimeInMs, wcBufferOut, nBufferLength, bShowHour, bShowMs));
         }
-        public long GetFormattedTimeFromMs(long nTimeInMs, char[] pstrTime, int arg2, bool bShowHour, bool bShowMs)
+        public long GetFormattedTimeFromMs(long nTimeInMs, char[] pstrTime, int nBufferLength, bool bShowHour, bool bShowMs)
         {
             TimeSpan t = TimeSpan.FromMilliseconds(nTimeInMs);
             string str = bShowHour ? string.Format("{0:00}:{1:00}:{2:00}", (int)t.TotalHours, t.Minutes, t.Seconds)
                                    : string.Format("{0:00}:{1:00}", (int)t.TotalMinutes, t.Seconds);
             if (bShowMs)
                 str += string.Format(".{0:000}", t.Milliseconds);
-            return Text(str, pstrTime, arg2);
+            return Text(str, pstrTime, nBufferLength);
         }
-        public long GetFormattedTimeFromSamples(short nPlayerId, long nTimeInSamples, char[] pstrTime, int arg3, bool bShowHour, bool bShowMs)
+        public long GetFormattedTimeFromSamples(short nPlayerId, long nTimeInSamples, char[] pstrTime, int nBufferLength, bool bShowHour, bool bShowMs)
         {
             long nMs = GetMsFromSamples(nPlayerId, nTimeInSamples);
-            return nMs < 0 ? nMs : GetFormattedTimeFromMs(nMs, pstrTime, arg3, bShowHour, bShowMs);
+            return nMs < 0 ? nMs : GetFormattedTimeFromMs(nMs, pstrTime, nBufferLength, bShowHour, bShowMs);
         }
         public long GetMsFromSamples(short nPlayerId, long nTimeInSamples)
         {
@@ -438,7 +438,7 @@ namespace JalteBex
         /// <summary>
         /// The sound's format ("44100 Hz, 2 channels, 16 bits") or its WAV INFO tags ("INAM=...", one a line).
         /// </summary>
-        public int EditorGetFileInfo(short nEditor, short nInfo, char[] pInfo, int arg3)
+        public int EditorGetFileInfo(short nEditor, short nInfo, char[] pInfo, int nBufferLength)
         {
             short nError;
             Sound s = Loaded(nEditor, out nError);
@@ -454,7 +454,7 @@ namespace JalteBex
                     str.AppendFormat("{0}={1}\r\n", Encoding.ASCII.GetString(s.tags, pos, 4), Encoding.UTF8.GetString(s.tags, pos + 8, nSize).TrimEnd('\0'));
                     pos += 8 + nSize + (nSize & 1);
                 }
-            return Text(str.ToString(), pInfo, arg3);
+            return Text(str.ToString(), pInfo, nBufferLength);
         }
 
         /// <summary>
