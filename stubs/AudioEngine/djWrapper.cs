@@ -383,7 +383,7 @@ namespace JalteBex
             Sound s = Loaded(nEditor, out nError);
             return s == null ? nError : s.DurationMs;
         }
-        public uint GetSoundDuration(short nWParam) => unchecked((uint)EditorGetSoundDuration(nWParam));
+        public uint GetSoundDuration(short nPlayerId) => unchecked((uint)EditorGetSoundDuration(nPlayerId));
         public int GetFileNumericInfo(short nPlayerId, int nInfo)
         {
             short nError;
