@@ -176,7 +176,7 @@ namespace JalteBex
         {
             if (Ed(nPlayerId) == null)
                 return Fail(enumErrorCodes.ERR_NOT_INITIALIZED);
-            return nOutputIndex < 0 || nOutputIndex >= GetOutputsCount() ? Fail(enumErrorCodes.ERR_INVALID_PARAMETER) : (short)(Ed(nPlayerId).nOutput = nOutputIndex);
+            return nOutputIndex < 0 || nOutputIndex >= GetOutputsCount() ? Fail(enumErrorCodes.ERR_INVALID_PARAMETER) : (Ed(nPlayerId).nOutput = nOutputIndex);
         }
         public short EnableOutputDevice(short nOutputIndex, bool bEnable) => nOutputIndex == 0 && s_bOutputs ? (short)0 : Fail(enumErrorCodes.ERR_INVALID_PARAMETER);
         public short GetDirectSoundVersion(short nPlayerId) => NA;
