@@ -124,7 +124,7 @@ namespace JalteBex
                 return null;
             byte[] buffer = File.ReadAllBytes(strPathname);
             return !bRaw ? Decode(buffer, buffer.Length)
-                : nEncodeMode < 0 || nEncodeMode > 5 || nFrequency <= 0 || nChannels <= 0 ? null
+                : nEncodeMode < 0 || nEncodeMode > (short)enumRAWEncodeModes.RAW_ENCODE_FLOAT32 || nFrequency <= 0 || nChannels <= 0 ? null
                 : ReadRaw(buffer, buffer.Length, nEncodeMode, bBigEndian, nFrequency, nChannels);
         }
         static Sound Session(int hWndEditorCtrl) => s_editors.Find(x => x != null && x.hWnd.ToInt32() == hWndEditorCtrl)?.sound;
@@ -298,9 +298,9 @@ namespace JalteBex
             double f = fPhase - Math.Floor(fPhase);
             switch (nWaveType)
             {
-                case 1: return f < 0.5 ? 1 : -1;
-                case 2: return (float)(2 * f - 1);
-                case 3: return (float)(f < 0.5 ? 4 * f - 1 : 3 - 4 * f);
+                case (short)enumSoundGenWaveTypes.SOUNDGEN_WAVE_SQUARE: return f < 0.5 ? 1 : -1;
+                case (short)enumSoundGenWaveTypes.SOUNDGEN_WAVE_SAWTOOTH: return (float)(2 * f - 1);
+                case (short)enumSoundGenWaveTypes.SOUNDGEN_WAVE_TRIANGLE: return (float)(f < 0.5 ? 4 * f - 1 : 3 - 4 * f);
             }
             return (float)Math.Sin(2 * Math.PI * f);
         }
@@ -353,9 +353,9 @@ namespace JalteBex
             return LoadGenerated(nEditor, Generate(nSampleRate, nChannels, nDurationMs, nFadeInMs, nFadeOutMs, (i, c) =>
             {
                 double w = s_random.NextDouble() * 2 - 1;
-                if (nNoiseType == 2)
+                if (nNoiseType == (short)enumSoundGenNoiseTypes.SOUNDGEN_NOISE_BROWN)
                     w = b[3 * c] = Math.Max(-1, Math.Min(1, b[3 * c] + w * 0.05));
-                else if (nNoiseType == 1)
+                else if (nNoiseType == (short)enumSoundGenNoiseTypes.SOUNDGEN_NOISE_PINK)
                 {
                     b[3 * c] = 0.99765 * b[3 * c] + w * 0.0990460;
                     b[3 * c + 1] = 0.96300 * b[3 * c + 1] + w * 0.2965164;
@@ -379,7 +379,8 @@ namespace JalteBex
                     return Fail(enumErrorCodes.ERR_INVALID_PARAMETER);
                 double fLow = new[] { 697, 770, 852, 941 }[k / 4], fHigh = new[] { 1209, 1336, 1477, 1633 }[k % 4];
                 Sound tone = Generate(nSampleRate, nChannels, nToneDurationMs, nFadeInMs, nFadeOutMs,
-                    (i, c) => fAmplitude * (Wave(0, fLow * i / nSampleRate) + Wave(0, fHigh * i / nSampleRate)) / 2);
+                    (i, c) => fAmplitude * (Wave((short)enumSoundGenWaveTypes.SOUNDGEN_WAVE_SINE, fLow * i / nSampleRate)
+                                          + Wave((short)enumSoundGenWaveTypes.SOUNDGEN_WAVE_SINE, fHigh * i / nSampleRate)) / 2);
                 if (tone == null)
                     return Fail(enumErrorCodes.ERR_INVALID_PARAMETER);
                 s = s.Splice(s.Length, 0, tone).Splice(s.Length + tone.Length, 0, new Sound(nSampleRate, 16, nChannels, s.ToSamples(nSilenceDurationMs)));

@@ -204,7 +204,7 @@ namespace JalteBex
         }
         public short EditorLoadFileRawFromMemory(short nEditor, byte[] pBuffer, int nBufferLength, short nEncodeMode, bool bIsBigEndian, int nFrequency, int nChannels)
         {
-            if (nEncodeMode < 0 || nEncodeMode > 5 || nFrequency <= 0 || nChannels <= 0)
+            if (nEncodeMode < 0 || nEncodeMode > (short)enumRAWEncodeModes.RAW_ENCODE_FLOAT32 || nFrequency <= 0 || nChannels <= 0)
                 return Fail(enumErrorCodes.ERR_INVALID_PARAMETER);
             return Load(nEditor, () => ReadRaw(pBuffer, Math.Min(nBufferLength, pBuffer.Length), nEncodeMode, bIsBigEndian, nFrequency, nChannels));
         }
@@ -646,17 +646,17 @@ namespace JalteBex
             int nMode = bRaw ? e.modes.nRAWMode : e.modes.nWavMode + (e.modes.nWavMode > 0 ? 1 : 0);
             if (nBits > 0)
                 nMode = nBits == 8 ? 0 : nBits == 16 || nBits == 24 || nBits == 32 ? nBits / 8 : -1;
-            if (nMode < 0 || nMode > 5)
+            if (nMode < 0 || nMode > (int)enumRAWEncodeModes.RAW_ENCODE_FLOAT32)
                 return Fail(enumErrorCodes.ERR_INVALID_PARAMETER);
             nBits = new[] { 8, 8, 16, 24, 32, 32 }[nMode];
-            byte[] pcm = EncodePcm(r, nBits, nMode == 5, nMode == 0, bRaw && e.bRawBigEndian);
+            byte[] pcm = EncodePcm(r, nBits, nMode == (int)enumRAWEncodeModes.RAW_ENCODE_FLOAT32, nMode == (int)enumRAWEncodeModes.RAW_ENCODE_PCM_U8, bRaw && e.bRawBigEndian);
             byte[] tags = bTags && !bRaw && r.tags != null ? r.tags : new byte[0];
             try
             {
                 using (FileStream f = File.Create(strPathname))
                 {
                     if (!bRaw)
-                        f.Write(WavHeader(r.nFrequency, r.data.Length, nBits, nMode == 5, pcm.Length, tags.Length), 0, 44);
+                        f.Write(WavHeader(r.nFrequency, r.data.Length, nBits, nMode == (int)enumRAWEncodeModes.RAW_ENCODE_FLOAT32, pcm.Length, tags.Length), 0, 44);
                     f.Write(pcm, 0, pcm.Length);
                     if (tags.Length > 0)
                     {
@@ -733,7 +733,7 @@ namespace JalteBex
         static Sound ReadRaw(byte[] buf, int nLength, short nEncodeMode, bool bIsBigEndian, int nFrequency, int nChannels)
         {
             int nBits = new[] { 8, 8, 16, 24, 32, 32 }[nEncodeMode];
-            Sound s = DecodePcm(buf, 0, nLength, nFrequency, nChannels, nBits, nEncodeMode == 5, nEncodeMode == 0, bIsBigEndian);
+            Sound s = DecodePcm(buf, 0, nLength, nFrequency, nChannels, nBits, nEncodeMode == (short)enumRAWEncodeModes.RAW_ENCODE_FLOAT32, nEncodeMode == (short)enumRAWEncodeModes.RAW_ENCODE_PCM_U8, bIsBigEndian);
             s.nType = enumFileTypes.FILE_TYPE_RAW;
             return s;
         }
