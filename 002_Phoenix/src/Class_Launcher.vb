@@ -61,12 +61,12 @@ Implements ICloneable
                 Do
                     Try
                         _process.Kill()
-                        If _process.HasExited = True Then
-                            Exit Sub
-                        End If
                     Catch ex As Exception
 
                     End Try
+                    If _process.WaitForExit(1) Then
+                        Exit Sub
+                    End If
                     cnt += 1
                 Loop Until cnt > 1000
 
@@ -139,26 +139,25 @@ Implements ICloneable
 
     Public Sub LearnMess()
         Try
-            Dim r As New IO.StreamReader(IO.Path.Combine(FileSystem.Dir, "sysinfo.dat"))
-            Dim line As String = r.ReadLine
+            Using r As New IO.StreamReader(IO.Path.Combine(FileSystem.Dir, "sysinfo.dat"))
+                Dim line As String = r.ReadLine
 
-            While line IsNot Nothing
-                If line.StartsWith("$info") Then
-                    Dim i() As String = line.Split("="c)
-                    line = r.ReadLine
-
-
-                    If line.StartsWith("$bio") Then
+                While line IsNot Nothing
+                    If line.StartsWith("$info") Then
+                        Dim i() As String = line.Split("="c)
                         line = r.ReadLine
-                        line = line.Trim("="c)
-                        line = line.Trim(" "c)
+
+
+                        If line.StartsWith("$bio") Then
+                            line = r.ReadLine
+                            line = line.Trim("="c)
+                            line = line.Trim(" "c)
+                        End If
+
                     End If
-
-                End If
-                line = r.ReadLine
-            End While
-
-            r.Close()
+                    line = r.ReadLine
+                End While
+            End Using
 
         Catch ex As Exception
         End Try
