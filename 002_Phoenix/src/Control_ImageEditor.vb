@@ -143,7 +143,11 @@ Public Class Control_ImageEditor
 
                     ' The decoded image is converted to a Bitmap and then back into an AtalaImage
                     ' by ShowImage. The stream is fully read before the Using block closes it.
-                    ShowImage(decoder.Read(openedFile, Nothing).ToBitmap)
+                    Using decoded As AtalaImage = decoder.Read(openedFile, Nothing)
+                        Using decodedBm As Bitmap = decoded.ToBitmap
+                            ShowImage(decodedBm)
+                        End Using
+                    End Using
 
                     openedFile.Close()
                 End Using
@@ -306,7 +310,6 @@ Public Class Control_ImageEditor
     End Sub
     Private Sub _applycolorreduction(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbApplyColorReduction.ItemClick
         'reduce the colors in the image to 16 colors of the selected palette
-        Viewer.Undos.Add("dither", True)
         Dim initialcolors(15) As System.Drawing.Color
         Dim fstype As Integer = 0
         Try
@@ -349,7 +352,9 @@ Public Class Control_ImageEditor
         ElseIf PaletteChoice.Contains("adaptive") Then
             ' Ask for a 16-colour adaptive palette built from the current image.
             Dim quantizer = New OctreeQuantizer(16, 2, False, initialColor)
-            Dim qbm As Bitmap = quantizer.QuantizeBitmap(Viewer.Image.ToBitmap)
+            Dim srcbm As Bitmap = Viewer.Image.ToBitmap
+            Dim qbm As Bitmap = quantizer.QuantizeBitmap(srcbm)
+            srcbm.Dispose()
             Dim tR, tG, tB As Integer
             Dim tColor As Color
 
@@ -366,19 +371,25 @@ Public Class Control_ImageEditor
                 tColor = System.Drawing.Color.FromArgb(tR, tG, tB)
                 initialcolors(loop1) = tColor
             Next
+            qbm.Dispose()
             initialcolors(15) = System.Drawing.Color.White
         End If
 
         Try
             ' The error level comes from the spin edit, which runs from 0 to 255 in steps of 2 and
             ' defaults to 128. ShowImage replaces Viewer.Image directly, so the only undo for this
-            ' step is the "dither" entry added at the top.
-            ShowImage(gfx.DitherToNewPalette(Me.Viewer.Image.ToBitmap, initialcolors, fstype, CType(Me.bmErrorLevel.EditValue, Short)))
+            ' step is the "dither" entry added just before it.
+            Using srcbm As Bitmap = Me.Viewer.Image.ToBitmap
+                Using dithered As Bitmap = gfx.DitherToNewPalette(srcbm, initialcolors, fstype, CType(Me.bmErrorLevel.EditValue, Short))
+                    Viewer.Undos.Add("dither", True)
+                    ShowImage(dithered)
+                End Using
+            End Using
+            ' This is raised only when the dither above succeeded.
+            RaiseEvent SetModified(True)
         Catch ex As Exception
 
         End Try
-        ' This is raised even when the dither above threw and the image was left unchanged.
-        RaiseEvent SetModified(True)
     End Sub
 
     Sub ShowImage(ByVal newbm As System.Drawing.Bitmap)
