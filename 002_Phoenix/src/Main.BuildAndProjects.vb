@@ -6,6 +6,8 @@ Imports Atalasoft.dotImage
 Partial Public Class Main
     Inherits DevExpress.XtraBars.Ribbon.RibbonForm
 
+    Private bundledContainerPath As String = ""
+
 #Region "Function Definitions & Function Calls"
 
 #Region "Scripting Tab Functions"
@@ -108,6 +110,8 @@ Partial Public Class Main
                 Readout.AppendText(vbNewLine & "Copying " & srcfile & " to " & fullTrgPath & vbNewLine & vbNewLine)
                 IO.File.Copy(srcfile, fullTrgPath, True)
             Catch ex As Exception
+                Readout.AppendText("Copy failed: " & ex.Message & vbNewLine)
+                Return FullSrcPath
             End Try
         End If
 
@@ -182,11 +186,16 @@ Partial Public Class Main
                 ToolArgs = Me.UnAliasSyntax(ToolArgs, srcfile2, fullTrgPath2, specs.ObjectSwitches, specs.ObjectFunctions)
                 ToolArgs = ToolArgs.Replace("{toolfolder}", GetParentFolderOrDefault(ToolPathname, Globals.ToolsFolder))
 
+                Dim ToolEnvVars2 As New System.Collections.Specialized.StringCollection
+                For Each envVar As String In ToolEnvVars
+                    ToolEnvVars2.Add(Me.UnAliasFolder(envVar).Replace("{toolfolder}", GetParentFolderOrDefault(ToolPathname, Globals.ToolsFolder)))
+                Next
+
                 Dim ip2 As New class_IntegratedProcess
                 With ip2
                     .Program = ToolPathname
                     .Args = ToolArgs
-                    .EnvironmentVars = ToolEnvVars
+                    .EnvironmentVars = ToolEnvVars2
                 End With
 
                 'Launch the Integrated Process
@@ -533,7 +542,7 @@ Partial Public Class Main
                         Try
                             frmObject.Save()        'dont need to unload it from the ui or remove it from the collection
                         Catch ex As Exception
-
+                            MsgBox("Could not save " & specs.DocPath & ": " & ex.Message, MsgBoxStyle.Exclamation)
                         End Try
                     End If
                 End If
@@ -598,6 +607,11 @@ Partial Public Class Main
                             Globals.Project.FileContents.Add(fc)
                         End If
                     Next
+
+                    Try
+                        System.IO.Directory.SetCurrentDirectory(Globals.Project.SolutionFolder)
+                    Catch ex As Exception
+                    End Try
                 End If
 
                 For Each specs As Class_FileSpecs In Globals.Project.FileSpecs
@@ -625,11 +639,11 @@ Partial Public Class Main
 
                 'Call the global function the serializes the project
                 SaveSerializedObject(Globals.Project, projectPathname)
+                If Bundled Then bundledContainerPath = projectPathname
 
 
                 'Super important! Needed just in case the fellow saves again!
-                'replace relative solution pathnames with full localized pathnames for each file spec, from the solution folder (a bundle was written from its own folder)
-                If Bundled Then System.IO.Directory.SetCurrentDirectory(Globals.Project.SolutionFolder)
+                'replace relative solution pathnames with full localized pathnames for each file spec
                 For Each specs As Class_FileSpecs In Globals.Project.FileSpecs
                     Try
                         If Not isUrl(specs.DocPath) Then
@@ -701,7 +715,7 @@ Partial Public Class Main
             request.UsePassive = True
             request.Credentials = New Net.NetworkCredential("anonymous@projecthost.example", "guest@projecthost.example")
 
-            Dim reader As New System.IO.StreamReader(Globals.Project.SolutionContainerPath)
+            Dim reader As New System.IO.StreamReader(bundledContainerPath)
             Dim data() As Byte = System.Text.Encoding.UTF8.GetBytes(reader.ReadToEnd)
             reader.Close()
             request.ContentLength = data.Length
