@@ -1744,7 +1744,7 @@ Partial Class Main
         Me.AllowMdiBar = True
         Me.Appearance.BackColor = System.Drawing.SystemColors.Control
         Me.Appearance.Font = New System.Drawing.Font("Trebuchet MS", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Appearance.ForeColor = System.Drawing.SystemColors.Control
+        Me.Appearance.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Appearance.Options.UseBackColor = True
         Me.Appearance.Options.UseFont = True
         Me.Appearance.Options.UseForeColor = True
