@@ -59,6 +59,7 @@ Partial Public Class Main
                 Dim itemImage As Bitmap = CType(hitInfo.GalleryItem.Image, Bitmap)
                 ' Items whose image is missing or not a Bitmap throw here and fall through to
                 ' clear dragItemHitInfo, so they cannot be dragged.
+                If DragDropCursor IsNot Nothing Then DragDropCursor.Dispose()
                 DragDropCursor = New Cursor(itemImage.GetHicon())
                 Return
             Catch ex As Exception
