@@ -562,9 +562,10 @@ Public MustInherit Class SubClass_MyBase
         Public Overrides Function GetStandardValues(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
             ' Return a StandardValuesCollection that holds a 
             ' list of recommended/suggested values.
-            Dim dlg As New OpenFileDialog
-            dlg.ShowDialog()
-            Return New System.ComponentModel.TypeConverter.StandardValuesCollection(dlg.FileNames)
+            Using dlg As New OpenFileDialog
+                dlg.ShowDialog()
+                Return New System.ComponentModel.TypeConverter.StandardValuesCollection(dlg.FileNames)
+            End Using
         End Function
     End Class
     Public Class ObjectConverter
@@ -654,10 +655,10 @@ Public MustInherit Class SubClass_MyBase
                             For Each occ As String In bi.ObjectNames
 
                                 ' IndexOf finds the first dot, so "lib.core.asm" gives "lib" here
-                                ' but "lib.core" in ObjectConverter. A name with no dot gives -1,
-                                ' Substring throws, and the Catch drops every suggestion.
-                                Dim iIndex As Integer = CurDoc.DocName.IndexOf(".")
-                                Dim sName As String = CurDoc.DocName.Substring(0, iIndex)
+                                ' but "lib.core" in ObjectConverter. A name with no dot is used
+                                ' whole.
+                                Dim iIndex As Integer = If(CurDoc.DocName, "").IndexOf(".")
+                                Dim sName As String = If(iIndex < 0, CurDoc.DocName, CurDoc.DocName.Substring(0, iIndex))
                                 AllOutputs.Add(sName & occ)
 
                             Next
