@@ -109,19 +109,19 @@ Public Class SuperClass_BitmapFont
     End Function
 
     ''' <summary>
-    ''' The return value comes only from saving the font file. The settings file is written even
-    ''' when that save fails, and errors from it are ignored.
+    ''' The return value is False if either the font file or the settings file cannot be written.
+    ''' The settings file is written even when the font save fails.
     ''' </summary>
     Public Overrides Function Save() As Boolean
         Dim result As Boolean = editor.Save(DocPath)
-        If result Then DocChanged = False
 
         DesignerSpecs.BitsPerRow = editor.FontWidthSpinner.Value
 
         'Save designer settings
         Try : SaveSerializedObject(DesignerSpecs, DesignerFile(DocPath))
-        Catch ex As Exception : End Try
+        Catch ex As Exception : result = False : End Try
 
+        If result Then DocChanged = False
         Return result
     End Function
 
@@ -152,7 +152,7 @@ Public Class SuperClass_BitmapFont
     End Function
 
     ''' <summary>
-    ''' Cancel keeps the editor open. Yes saves and then closes whatever Save returns. No closes
+    ''' Cancel keeps the editor open. Yes saves and closes only if Save succeeds. No closes
     ''' without saving.
     ''' </summary>
     Public Overrides Function CloseProperly() As Boolean
@@ -166,7 +166,7 @@ Public Class SuperClass_BitmapFont
             If UserResponse = MsgBoxResult.Cancel Then
                 okToClose = False
             ElseIf UserResponse = MsgBoxResult.Yes Then
-                Save()
+                okToClose = Save()
             End If
 
         End If
