@@ -88,13 +88,12 @@ Public Class SuperClass_HTMLeditor
     End Sub
     Public Overrides Function Load(ByVal path As String) As Boolean
         Try
-            Dim f As FileStream = File.OpenRead(path)
-            ' StreamReader detects a byte-order mark and otherwise reads as UTF-8.
-            Dim r As StreamReader = New StreamReader(f)
-            Dim htm As String = r.ReadToEnd
-            editor.WinFormHtmlEditor1.DocumentHtml = htm
-            f.Close()
-            f.Dispose()
+            Using f As FileStream = File.OpenRead(path)
+                ' StreamReader detects a byte-order mark and otherwise reads as UTF-8.
+                Dim r As StreamReader = New StreamReader(f)
+                Dim htm As String = r.ReadToEnd
+                editor.WinFormHtmlEditor1.DocumentHtml = htm
+            End Using
             ' DocPath is set only after a successful read, so a failed Load keeps the previous
             ' path.
             DocPath = path
