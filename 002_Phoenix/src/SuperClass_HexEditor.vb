@@ -123,7 +123,7 @@ Public Class SuperClass_HexEditor
             ' (2,147,483,647), which goes to the Catch before anything is written.
             Dim len As Integer = CInt(editor.ByteProvider.Length)
 
-            ' A zero-length buffer writes nothing, so the file on disk keeps its previous bytes.
+            ' A zero-length buffer writes an empty file, so the file on disk loses its previous bytes.
             If len <> 0 Then
                 ' VB declares the upper bound here, so len = 16 gives b(0) through b(15), which is
                 ' exactly 16 bytes.
@@ -132,9 +132,13 @@ Public Class SuperClass_HexEditor
                     b(i) = editor.ByteProvider.ReadByte(i)
                 Next
                 System.IO.File.WriteAllBytes(DocPath, b)
+            Else
+                System.IO.File.WriteAllBytes(DocPath, New Byte() {})
             End If
             editor.ByteProvider.ApplyChanges()
         Catch ex As Exception
+            MsgBox("Can't save the file: " & vbCrLf & DocPath)
+            Return False
         End Try
         DocChanged = False
         Return True 'Savedfile
@@ -243,7 +247,7 @@ Public Class SuperClass_HexEditor
         Dim r As New Rectangle(New Point(0, 0), New Size(1000, 1000))
         editor.DrawToBitmap(bm, r)
         gr.DrawImage(bm, r)
-        gr.Dispose()
+        bm.Dispose()
     End Sub
     Public Overrides Sub PrintDialog()
         PrintDialog1.Document = PrintDocument1
