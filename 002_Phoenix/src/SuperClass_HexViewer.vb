@@ -55,8 +55,8 @@ Public Class SuperClass_HexViewer
 
     Public Overrides Function Load(ByVal path As String) As Boolean
         DocPath = path
+        Dim file As FileStream = Nothing
         Try
-            Dim file As FileStream
             file = New FileStream(path, FileMode.Open, FileAccess.Read)
             ' The upper bound is Length - 1, so the array holds exactly Length bytes. An empty
             ' file gives bound -1, which is a zero-length array. CInt overflows for files above
@@ -70,6 +70,7 @@ Public Class SuperClass_HexViewer
             isLoaded = True
             Return True
         Catch ex As Exception
+            If file IsNot Nothing Then file.Close()
             MsgBox("Can't load the file: " & vbCrLf & path)
             Return False
         End Try
