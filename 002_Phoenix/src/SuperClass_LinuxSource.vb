@@ -198,11 +198,11 @@ Public Class SuperClass_LinuxSource
 
     End Function
     Public Overrides Function Save() As Boolean
-        editor.syntaxedit.Modified = False
-        Me.DocChanged = False
         Try
             ' File.WriteAllText writes UTF-8 without a byte order mark.
-            System.IO.File.WriteAllText(Me.DocPath, editor.syntaxedit.Lines.Text)
+            System.IO.File.WriteAllText(Me.DocPath, editor.syntaxedit.Lines.Text.Replace(vbCrLf, editor.syntaxedit.Lines.LineTerminator))
+            editor.syntaxedit.Modified = False
+            Me.DocChanged = False
             Return True
         Catch ex As Exception
             MsgBox("There was a problem saving the file: " & Me.DocPath)
@@ -253,7 +253,7 @@ Public Class SuperClass_LinuxSource
             If res = MsgBoxResult.Cancel Then
                 ok = False
             ElseIf res = MsgBoxResult.Yes Then
-                Me.Save()
+                ok = Me.Save()
             End If
         End If
         If ok Then
