@@ -240,10 +240,10 @@ Public Class SuperClass_MacSource
   ' Save 
   Public Overrides Function Save() As Boolean
 
-    editor.syntaxedit.Modified = False
-    DocChanged = False
     Try
       File.WriteAllText(Me.DocPath, editor.syntaxedit.Lines.Text)
+      editor.syntaxedit.Modified = False
+      DocChanged = False
       Return True
     Catch ex As Exception
       MsgBox("There was a problem saving the file: " + Me.DocPath)
@@ -297,11 +297,11 @@ Public Class SuperClass_MacSource
       If result = MsgBoxResult.Cancel Then
         okToClose = False
       ElseIf result = MsgBoxResult.Yes Then
-        Save()
+        okToClose = Save()
       End If
 
     End If
-    ' Cancel keeps the document open and the editor alive. Yes and No both dispose it.
+    ' Cancel, or a Yes whose save fails, keeps the document open and the editor alive.
     If okToClose Then
       Try
         editor.Dispose()
