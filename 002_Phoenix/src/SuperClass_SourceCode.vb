@@ -234,10 +234,10 @@ Public Class SuperClass_SourceCode
     End Function
 
     Public Overrides Function Save() As Boolean
-        editor.syntaxedit.Modified = False
-        Me.DocChanged = False
         Try
             editor.syntaxedit.SaveFile(Me.DocPath)
+            editor.syntaxedit.Modified = False
+            Me.DocChanged = False
             Return True
         Catch ex As Exception
             ' A write that throws shows this message and returns False.
@@ -287,7 +287,7 @@ Public Class SuperClass_SourceCode
             If response = MsgBoxResult.Cancel Then
                 result = False
             ElseIf response = MsgBoxResult.Yes Then
-                Me.Save()
+                result = Me.Save()
             End If
         End If
 
