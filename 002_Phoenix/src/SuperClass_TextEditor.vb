@@ -127,11 +127,11 @@ Public Class SuperClass_TextEditor
     End Function
 
     Public Overrides Function Save() As Boolean
-        editor.Modified = False
-        DocChanged = False
         Try
             ' A write that throws shows a message and returns False.
             editor.SaveFile(Me.DocPath)
+            editor.Modified = False
+            DocChanged = False
             Return True
         Catch ex As Exception
             MsgBox("There was a problem saving the file: " & Me.DocPath)
@@ -176,7 +176,7 @@ Public Class SuperClass_TextEditor
             If response = MsgBoxResult.Cancel Then
                 result = False
             ElseIf response = MsgBoxResult.Yes Then
-                Me.Save()
+                result = Me.Save()
             End If
         End If
 
