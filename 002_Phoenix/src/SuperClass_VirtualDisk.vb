@@ -77,9 +77,9 @@ Public Class SuperClass_VirtualDisk
             Dim size As String = "--tracks=" & editor.numericalTracks.Value.ToString & " --heads=" & _
                 editor.numericalHeads.Value.ToString & " --sectors=" & editor.numericalSectors.Value.ToString
             Dim prog As String = IO.Path.Combine(ToolsFolder, "imgtool.exe")
-            ' Disk type comes from DiskSpecs, so callers must copy the selector text into it
-            ' first. The quotes keep paths with spaces as one argument.
-            Dim args As String = "create " & DiskSpecs.DiskType & " " & Chr(34) & IO.Path.Combine(Project.SolutionFolder, IO.Path.GetFileName(DocPath)) & Chr(34) & " " & size & " " & switches
+            ' Disk type also comes from the controls, so the selected type is used even if
+            ' unsaved. The quotes keep paths with spaces as one argument.
+            Dim args As String = "create " & editor.VirtualDiskTypeSelector.Text & " " & Chr(34) & DocPath & Chr(34) & " " & size & " " & switches
             Dim proc As New class_IntegratedProcess With {.Program = prog, .Args = args.Trim}
             proc.Launch()
             ' If launching throws, the message box shows the error and the changed flag stays as
@@ -121,8 +121,7 @@ Public Class SuperClass_VirtualDisk
     End Function
 
     Public Overrides Function Save() As Boolean
-        ' Copy the controls into DiskSpecs before WriteNewDisk, which reads DiskType from
-        ' DiskSpecs, and before serializing.
+        ' Copy the controls into DiskSpecs before serializing.
         DiskSpecs.DiskType = editor.VirtualDiskTypeSelector.Text
         DiskSpecs.Sectors = editor.numericalSectors.Value
         DiskSpecs.Tracks = editor.numericalTracks.Value
