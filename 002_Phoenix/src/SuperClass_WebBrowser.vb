@@ -127,6 +127,7 @@ Public Class SuperClass_WebBrowser
     End Function
 
     Public Overrides Function SaveAs() As Boolean
+        If thecontrol.browser.Url Is Nothing Then Return False
         Dim path As String = FixLocalUrl(thecontrol.browser.Url.ToString)
         Dim targ As String = GetTargetFolder(path)
         ' This changes the process-wide current directory, which also affects later relative paths
