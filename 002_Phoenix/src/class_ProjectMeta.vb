@@ -26,8 +26,8 @@ Public Class class_ProjectMeta
     End Function
 
     ''' <summary>
-    ''' Falls back to "Anonymous" if Environment.UserName throws. _deadline is not set here, so
-    ''' Deadline reads Date.MinValue until Contract or Deadline is assigned.
+    ''' Falls back to "Anonymous" if Environment.UserName throws. Contract is set to 90 here,
+    ''' so Deadline starts 90 days from today.
     ''' </summary>
     Public Sub New()
         Dim UserName As String = "Anonymous"
@@ -43,7 +43,7 @@ Public Class class_ProjectMeta
         _version = New Version(0, 0, 1)
         _creationdate = Date.Today
         _lastbuild = Date.Now
-        _contract = 90
+        Contract = 90
         _notes = "Make it happen!"
     End Sub
 
