@@ -239,7 +239,7 @@ Public Class SuperClass_Audio
 
     ''' <summary>
     ''' Writes the sound to DocPath through the control's export (WAV, as EncodeFormats starts),
-    ''' clears the changed flag and returns whether the file was written.
+    ''' clears the changed flag when it was written and returns whether it was.
     ''' </summary>
     Public Overrides Function Save() As Boolean
         Dim written As Boolean = False
@@ -249,7 +249,7 @@ Public Class SuperClass_Audio
 
         End Try
 
-        DocChanged = False
+        If written Then DocChanged = False
 
         Return written
 
@@ -302,7 +302,7 @@ Public Class SuperClass_Audio
 #Region " CloseProperly "
 
     ''' <summary>
-    ''' Cancel keeps the editor open. Yes saves and then closes whatever Save returns. No closes
+    ''' Cancel keeps the editor open. Yes saves and closes only if Save succeeds. No closes
     ''' without saving. Comparing the DialogResult against MsgBoxResult works because Yes (6) and
     ''' Cancel (2) have the same values in both enums.
     ''' </summary>
@@ -317,7 +317,7 @@ Public Class SuperClass_Audio
             If UserResponse = MsgBoxResult.Cancel Then
                 okToClose = False
             ElseIf UserResponse = MsgBoxResult.Yes Then
-                Save()
+                okToClose = Save()
             End If
 
         End If
@@ -392,7 +392,7 @@ Public Class SuperClass_Audio
             editor.DrawToBitmap(ControlBitmap, CaptureRectangle)
             .DrawImage(ControlBitmap, CaptureRectangle)
 
-            .Dispose()
+            ControlBitmap.Dispose()
 
         End With
 

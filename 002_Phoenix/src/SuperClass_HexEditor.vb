@@ -186,7 +186,7 @@ Public Class SuperClass_HexEditor
     Public Overrides Function CloseProperly() As Boolean
         Dim RetValue As Boolean = True
         ' Either flag triggers the prompt. Cancel returns False and the pane stays open. No closes
-        ' without writing. Yes saves and closes whatever Save returns.
+        ' without writing. Yes saves and closes only if Save succeeds.
         If DocChanged = True Or editor.ByteProvider.HasChanges Then
             Dim msg As String = DocPath
             Dim x As MsgBoxResult = CType(MessageBox.Show(msg, "Save changes to this file?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question), MsgBoxResult)
@@ -194,7 +194,7 @@ Public Class SuperClass_HexEditor
                 Return False
             Else
                 If x = MsgBoxResult.Yes Then
-                    Save()
+                    RetValue = Save()
                 End If
             End If
         End If

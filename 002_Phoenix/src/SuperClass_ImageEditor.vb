@@ -104,9 +104,10 @@ Public Class SuperClass_ImageEditor
         Return editor.Load(pathname)
     End Function
     Public Overrides Function Save() As Boolean
-        ' DocChanged is cleared before the write, whatever editor.Save returns.
-        DocChanged = False
-        Return editor.Save(DocPath)
+        ' DocChanged is cleared only when the write succeeds.
+        Dim saved As Boolean = editor.Save(DocPath)
+        If saved Then DocChanged = False
+        Return saved
     End Function
 
     Public Overrides Function SaveAs() As Boolean
@@ -142,7 +143,7 @@ Public Class SuperClass_ImageEditor
                 Return False
             Else
                 If result = MsgBoxResult.Yes Then
-                    Save()
+                    RetValue = Save()
                 End If
             End If
         End If
@@ -179,8 +180,9 @@ Public Class SuperClass_ImageEditor
         Dim gr As System.Drawing.Graphics = e.Graphics
         ' Prints the file on disk at DocPath, not the viewer's image, so unsaved edits are not
         ' printed. It is one page, drawn at the origin.
-        gr.DrawImage(Image.FromFile(DocPath), 0, 0)
-        gr.Dispose()
+        Using img As Image = Image.FromFile(DocPath)
+            gr.DrawImage(img, 0, 0)
+        End Using
         e.HasMorePages = False
     End Sub
 
