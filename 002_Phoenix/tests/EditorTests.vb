@@ -35,6 +35,21 @@ Public Class EditorTests
         Assert.False(editor.DocChanged)
     End Sub
 
+    <Theory>
+    <InlineData("SourceCode")>
+    <InlineData("MacSource")>
+    <InlineData("LinuxSource")>
+    <InlineData("Text")>
+    Public Sub SaveThatCannotWriteLeavesTheDocumentChanged(ByVal classname As String)
+        Window.Activate()
+        Dim editor = Open(classname, "prog.asm", Encoding.ASCII.GetBytes("rts"))
+        Dim edit = If(TypeOf editor.Control Is Control_SourceCode, CType(editor.Control, Control_SourceCode).syntaxedit, CType(editor.Control, QWhale.Editor.SyntaxEdit))
+        View(edit).SelectedText = "; hi"
+        editor.DocPath = Path.Combine(dir, "gone", "prog.asm")
+        Assert.False(editor.Save())
+        Assert.True(editor.DocChanged)
+    End Sub
+
     <Fact>
     Public Sub SourceEditorTakesTheBuildersSchemeAndSettingsFromTheSyntaxFolders()
         IO.File.WriteAllText(Path.Combine(Globals.SyntaxSchemesFolder, "asm6809.xml"), "<LexScheme><Name>asm6809</Name></LexScheme>")
@@ -99,11 +114,14 @@ Public Class EditorTests
     End Sub
 
     <Fact>
-    Public Sub HexEditorSavesAChangedByte()
+    Public Sub HexEditorSavesAChangedByteAndAnEmptiedFile()
         Dim editor = CType(Open("Hex", "data.bin", New Byte() {1, 2, 3, 4}), SuperClass_HexEditor)
         editor.editor.ByteProvider.WriteByte(2, &HAB)
         Assert.True(editor.Save())
         Assert.Equal(New Byte() {1, 2, &HAB, 4}, IO.File.ReadAllBytes(editor.DocPath))
+        editor.editor.ByteProvider.DeleteBytes(0, 4)
+        Assert.True(editor.Save())
+        Assert.Empty(IO.File.ReadAllBytes(editor.DocPath))
     End Sub
 
     <Fact>

@@ -90,6 +90,11 @@ Public Class ImageDiskTests
         Assert.Equal(40D, reopened.editor.numericalTracks.Value)
         Assert.Equal(2D, reopened.editor.numericalHeads.Value)
         Assert.Equal("360K", reopened.editor.diskkbytes.Text)
+
+        ' Saved as a file in another folder, the image is made there.
+        reopened.DocPath = Path.Combine(Directory.CreateDirectory(Path.Combine(dir, "other")).FullName, "copy.dsk")
+        Assert.True(reopened.Save())
+        Assert.Equal(40 * 2 * 18 * 256 + 2, New FileInfo(reopened.DocPath).Length)
     End Sub
 
     <Fact>

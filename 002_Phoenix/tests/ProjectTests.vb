@@ -152,6 +152,7 @@ Public Class ProjectTests
         Assert.Equal(folder, p.SolutionFolder)
         Assert.True(File.Exists(Path.Combine(folder, "Created.phx")))
         Assert.Equal("Tester", p.ProjectMeta.Author)
+        Assert.Equal(Date.Today.AddDays(p.ProjectMeta.Contract), p.ProjectMeta.Deadline)
         Assert.Same(p.ProjectMeta, Window.props_Project.SelectedObject)
         Application.DoEvents()
         Assert.Contains(Window.SolutionTree.Nodes(0).Nodes.Cast(Of TreeNode), Function(n) n.Text = "Created")

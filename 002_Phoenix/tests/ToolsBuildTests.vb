@@ -96,7 +96,10 @@ Public Class ToolsBuildTests
 
     <Fact>
     Public Sub GoBuildsDisksFirstThenEachFilesAlphaAndBetaSteps()
-        Globals.Tools.Add(New class_Tool("log", "/bin/sh", "-c ""echo {in} >> '{projectfolder}/order.log'"""))
+        ' Both steps write to the log that the tool's environment names.
+        Dim log As New class_Tool("log", "/bin/sh", "-c ""echo {in} >> $LOG""")
+        log.EnvironmentVars.Add("LOG={projectfolder}/order.log")
+        Globals.Tools.Add(log)
         Dim text As New Class_FileSpecs With {.ClassName = "Text", .Action = "Build", .Builder = "log", .ObjectAction = "Build", .ObjectBuilder = "log"}
         Dim disk As New Class_FileSpecs With {.ClassName = "Disk"}
         NewProject(text, disk)
