@@ -589,14 +589,13 @@ Partial Public Class Main
         Return item
     End Function
     Private Sub _NavBarLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles FileNav.MouseClick
-        Dim p As System.Drawing.Point = Windows.Forms.Control.MousePosition
         Dim hi As NavBarHitInfo = FileNav.CalcHitInfo(e.Location)
         If hi.HitTest = NavBarHitTest.Link Then
             Dim item As NavBarItem = hi.Link.Item
             FileNav.SelectedLink = hi.Link
             Dim f As XtraForm = FormForNavBarItem(item)
             If f IsNot Nothing Then f.Activate()
-            If e.Button = Windows.Forms.MouseButtons.Right Then Dim p2 As Point = Cursor.Position : Dim p3 As Point = PointToClient(p2) : popupmenu_NavBar.Show(PointToScreen(p3))
+            If e.Button = Windows.Forms.MouseButtons.Right Then popupmenu_NavBar.Show(Cursor.Position)
 
         End If
     End Sub
@@ -605,7 +604,6 @@ Partial Public Class Main
     ''' succeeds.
     ''' </summary>
     Private Sub _NavBarLinkDoubleClicked(ByVal sender As Object, ByVal e As MouseEventArgs) Handles FileNav.MouseDoubleClick
-        Dim p As System.Drawing.Point = Windows.Forms.Control.MousePosition
         Dim hi As NavBarHitInfo = FileNav.CalcHitInfo(e.Location)
         If hi.HitTest = NavBarHitTest.Link Then
             Dim item As NavBarItem = hi.Link.Item
