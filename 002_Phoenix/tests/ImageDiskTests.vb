@@ -74,7 +74,7 @@ Public Class ImageDiskTests
 
     <Fact>
     Public Sub DiskSaveCreatesTheImageWithImgtoolAndKeepsItsSpecs()
-        ' The image is made in the solution folder of the open project.
+        ' The image is made at the document's path, here in the solution folder of the open project.
         Globals.Project = New class_Project With {.SolutionContainerPath = Path.Combine(dir, "disks.phx")}
         Dim docPath As String = Path.Combine(dir, "my disk.dsk")
         Dim ed As New SuperClass_VirtualDisk(New Class_FileSpecs With {.ClassName = "Disk"})
