@@ -123,18 +123,13 @@ Public Class SuperClass_HexEditor
             ' (2,147,483,647), which goes to the Catch before anything is written.
             Dim len As Integer = CInt(editor.ByteProvider.Length)
 
-            ' A zero-length buffer writes an empty file, so the file on disk loses its previous bytes.
-            If len <> 0 Then
-                ' VB declares the upper bound here, so len = 16 gives b(0) through b(15), which is
-                ' exactly 16 bytes.
-                Dim b(len - 1) As Byte
-                For i = 0 To len - 1
-                    b(i) = editor.ByteProvider.ReadByte(i)
-                Next
-                System.IO.File.WriteAllBytes(DocPath, b)
-            Else
-                System.IO.File.WriteAllBytes(DocPath, New Byte() {})
-            End If
+            ' VB declares the upper bound here, so len = 16 gives b(0) through b(15), which is
+            ' exactly 16 bytes, and len = 0 gives an empty array, which writes an empty file.
+            Dim b(len - 1) As Byte
+            For i = 0 To len - 1
+                b(i) = editor.ByteProvider.ReadByte(i)
+            Next
+            System.IO.File.WriteAllBytes(DocPath, b)
             editor.ByteProvider.ApplyChanges()
         Catch ex As Exception
             MsgBox("Can't save the file: " & vbCrLf & DocPath)
