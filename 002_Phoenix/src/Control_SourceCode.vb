@@ -19,18 +19,17 @@ Public Class Control_SourceCode
     Private Sub _locationchanged(ByVal sender As Object, ByVal e As EventArgs) Handles syntaxedit.SourceStateChanged
         ' Modified Delegates
         If syntaxedit.Source.Modified Then
-            ' While the source is marked modified, only the event is raised and the status label
-            ' keeps its previous text.
+            ' While the source is marked modified, the event is raised as well; the status label
+            ' follows the caret either way.
             RaiseEvent TextModifiedEvent()
-        Else
-            ' Changes
-            Dim position As Point = syntaxedit.Source.Position
-            Dim t As String = "Line # of $,  Character %"
-            t = t.Replace("#", (position.Y + 1).ToString)
-            t = t.Replace("$", syntaxedit.Lines.Count.ToString)
-            t = t.Replace("%", (position.X + 1).ToString)
-            ToolStripStatusLabel1.Text = t
         End If
+        ' Changes
+        Dim position As Point = syntaxedit.Source.Position
+        Dim t As String = "Line # of $,  Character %"
+        t = t.Replace("#", (position.Y + 1).ToString)
+        t = t.Replace("$", syntaxedit.Lines.Count.ToString)
+        t = t.Replace("%", (position.X + 1).ToString)
+        ToolStripStatusLabel1.Text = t
     End Sub
 
 #Region "Bookmark"

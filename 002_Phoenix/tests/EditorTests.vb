@@ -88,6 +88,9 @@ Public Class EditorTests
         Click(ctl.bbClearBookmarks)
         Click(ctl.bbNextBookmark)
         Assert.Equal("Line 4 of 5,  Character 1", ctl.ToolStripStatusLabel1.Text)
+        ' Typing marks the source modified; the line keeps following the caret.
+        typing.SelectedText = "x"
+        Assert.Equal("Line 4 of 5,  Character 2", ctl.ToolStripStatusLabel1.Text)
 
         Click(ctl.bbSplitV)
         Dim split = CType(ctl.syntaxedit.Controls(0), SplitContainer)
