@@ -46,11 +46,11 @@ Partial Public Class Main
 
             editor = CreateEditorBySpecs(newspecs)
 
-            ' An open form of the old class is saved and closed only after the new editor has
-            ' loaded the file.
+            ' An open form of the old class is saved first, so the new editor loads its edits,
+            ' and closed only after the new editor has loaded the file.
+            If frm IsNot Nothing Then CType(frm.Tag, SubClass_MyBase).Save()
             If editor.Load(filepath) Then
                 If frm IsNot Nothing Then
-                    editor.Save()
                     CloseForm(frm)
                 End If
                 newspecs.EditorForm = AddEditorForm(editor)

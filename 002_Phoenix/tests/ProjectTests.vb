@@ -312,6 +312,8 @@ Public Class ProjectTests
         Assert.Null(specs.EditorForm)
         Raise(Window.FileNav, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 20, NavPoint("Text", specs.NavBarItem).Y, 0))
         Assert.IsType(Of SuperClass_TextEditor)(specs.EditorForm.Tag)
+        ' An edit not yet saved goes with the file into the other editor.
+        CType(CType(CType(specs.EditorForm.Tag, SuperClass_TextEditor).editor.Controls(0), SplitContainer).Panel1.Controls(0), TextBox).SelectedText = "; moved" & vbCrLf
 
         Dim target = Window.FileNav.PointToScreen(NavPoint("SourceCode"))
         Dim link = Window.FileNav.Groups.First(Function(g) g.Caption = "Text").ItemLinks(0)
@@ -319,6 +321,7 @@ Public Class ProjectTests
         Dim moved As Class_FileSpecs = p.FileSpecs(0)
         Assert.Equal({"SourceCode", "asm6809", "Build"}, {moved.ClassName, moved.Builder, moved.Action})
         Assert.IsType(Of SuperClass_SourceCode)(moved.EditorForm.Tag)
+        Assert.Equal("; moved" & vbCrLf & " nop", CType(moved.EditorForm.Tag, SuperClass_SourceCode).editor.syntaxedit.Lines.Text)
         Assert.Same(link.Group, Window.FileNav.Groups.First(Function(g) g.Caption = "SourceCode"))
 
         Window.FileNav.SelectedLink = link
