@@ -421,10 +421,10 @@ Partial Public Class Main
         FetchAllSpecs()
         If frm IsNot Nothing Then
             Dim filespec As Class_FileSpecs = SpecsForForm(frm)
-            If filespec IsNot Nothing Then filespec.EditorForm = Nothing
             Dim editor As SubClass_MyBase = frm.Tag
             If editor IsNot Nothing Then
                 If editor.CloseProperly Then
+                    If filespec IsNot Nothing Then filespec.EditorForm = Nothing
                     frm.Close()
                     frm.Dispose()
                 Else

@@ -314,6 +314,10 @@ Public Class ProjectTests
         Assert.IsType(Of SuperClass_TextEditor)(specs.EditorForm.Tag)
         ' An edit not yet saved goes with the file into the other editor.
         CType(CType(CType(specs.EditorForm.Tag, SuperClass_TextEditor).editor.Controls(0), SplitContainer).Panel1.Controls(0), TextBox).SelectedText = "; moved" & vbCrLf
+        ' Closing it is cancelled at the question (the guard's close); the component keeps its window.
+        Window.navpopup_CloseForm.PerformClick()
+        Assert.NotNull(specs.EditorForm)
+        Assert.Single(Messages) : Messages.Clear()
 
         Dim target = Window.FileNav.PointToScreen(NavPoint("SourceCode"))
         Dim link = Window.FileNav.Groups.First(Function(g) g.Caption = "Text").ItemLinks(0)
