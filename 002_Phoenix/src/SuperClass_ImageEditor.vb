@@ -78,7 +78,9 @@ Public Class SuperClass_ImageEditor
     Public Overrides Sub PasteSelection()
         If Clipboard.ContainsImage() Then
             clipboardData = CType(Clipboard.GetDataObject, DataObject)
-            Dim image As AtalaImage = CType(clipboardData.GetData(DataFormats.Bitmap), AtalaImage)
+            ' Another program's copy is a plain Bitmap; this editor's own copy is an AtalaImage.
+            Dim data As Object = clipboardData.GetData(DataFormats.Bitmap)
+            Dim image As AtalaImage = If(TryCast(data, AtalaImage), AtalaImage.FromBitmap(CType(data, Bitmap)))
             editor.Viewer.Image = image
         End If
         MyBase.PasteSelection()
