@@ -127,11 +127,11 @@ Public Class SuperClass_ImageEditor
         Using saveDialog1
             If saveDialog1.ShowDialog = DialogResult.OK Then
                 DocPath = saveDialog1.FileName
-                ' After OK this returns True regardless of Save's result. Undo history is cleared
-                ' once the file is written.
-                Save()
-                editor.Viewer.Undos.Clear()
-                Return True
+                ' Undo history is cleared, and True returned, once the file is written.
+                If Save() Then
+                    editor.Viewer.Undos.Clear()
+                    Return True
+                End If
             End If
         End Using
         Return False

@@ -59,6 +59,12 @@ Public Class ImageDiskTests
             Assert.True(again.Load(ed.DocPath))
             Assert.Equal(dithered, Pixels(again.editor.Viewer.Image.ToBitmap))
         Next
+
+        ' A Save As that can't write answers False and keeps the undo history.
+        Window.Activate()
+        PickingFile(Path.Combine(dir, "gone", "out.png"), Sub() Assert.False(ed.SaveAs()))
+        ed.Undo()
+        Assert.NotEqual(dithered, Pixels(c.Viewer.Image.ToBitmap))
     End Sub
 
     <Fact>
