@@ -320,6 +320,7 @@ Partial Public Class Main
         Try
             editor.Save()
         Catch ex As Exception
+            If editor IsNot Nothing Then MsgBox("Could not save " & editor.DocPath & ": " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 

@@ -58,15 +58,15 @@ Partial Public Class Main
         CloseSolution()
     End Sub
     ''' <summary>
-    ''' Errors are ignored, including having no active editor: a Nothing from GetActiveEditor makes
-    ''' the call throw into the empty Catch.
+    ''' Having no active editor is ignored: a Nothing from GetActiveEditor makes the call throw
+    ''' into the Catch, which then shows nothing. A save that throws shows its error.
     ''' </summary>
     Private Sub SaveToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles tidybar_Save.ItemClick
+        Dim ed As SubClass_MyBase = GetActiveEditor()
         Try
-            Dim ed As SubClass_MyBase = GetActiveEditor()
             ed.Save()
         Catch ex As Exception
-
+            If ed IsNot Nothing Then MsgBox("Could not save " & ed.DocPath & ": " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 #End Region

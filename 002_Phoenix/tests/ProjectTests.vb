@@ -420,6 +420,15 @@ Public Class ProjectTests
                       End Sub, print)
         Next
         Assert.Equal({"Print", "Print"}, shown)
+
+        ' A save that throws (a disk's settings file in a folder that is gone) says so, from the
+        ' tab's menu and from the quick access bar.
+        Dim disk = AddExisting("Disk", Sample("d.dsk", ""))
+        disk.EditorForm.Tag.DocPath = Path.Combine(outside, "gone", "d.dsk")
+        Messages.Clear()
+        Window.tabpopup_Save.PerformClick()
+        Click(Window.tidybar_Save)
+        Assert.Equal(2, Messages.Count)
     End Sub
 
     <Fact>
