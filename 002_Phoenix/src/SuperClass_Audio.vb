@@ -239,7 +239,7 @@ Public Class SuperClass_Audio
 
     ''' <summary>
     ''' Writes the sound to DocPath through the control's export (WAV, as EncodeFormats starts),
-    ''' clears the changed flag when it was written and returns whether it was.
+    ''' clears the changed flag when it was written, says so when it wasn't, and returns whether it was.
     ''' </summary>
     Public Overrides Function Save() As Boolean
         Dim written As Boolean = False
@@ -249,7 +249,7 @@ Public Class SuperClass_Audio
 
         End Try
 
-        If written Then DocChanged = False
+        If written Then DocChanged = False Else MsgBox("There was a problem saving the file: " & DocPath)
 
         Return written
 

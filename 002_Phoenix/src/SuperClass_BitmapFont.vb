@@ -109,7 +109,8 @@ Public Class SuperClass_BitmapFont
     End Function
 
     ''' <summary>
-    ''' The return value is False if either the font file or the settings file cannot be written.
+    ''' The return value is False, and a message shown, if either the font file or the settings file
+    ''' cannot be written.
     ''' The settings file is written even when the font save fails.
     ''' </summary>
     Public Overrides Function Save() As Boolean
@@ -121,7 +122,7 @@ Public Class SuperClass_BitmapFont
         Try : SaveSerializedObject(DesignerSpecs, DesignerFile(DocPath))
         Catch ex As Exception : result = False : End Try
 
-        If result Then DocChanged = False
+        If result Then DocChanged = False Else MsgBox("There was a problem saving the file: " & DocPath)
         Return result
     End Function
 

@@ -70,6 +70,11 @@ Public Class AudioTests
         File.Delete(saved)
         Click(Window.tidybar_Save)
         Assert.Equal(File.ReadAllBytes(wav), File.ReadAllBytes(saved))
+        ' A sound that can't be written says so.
+        Messages.Clear()
+        Globals.GetActiveEditor().DocPath = Path.Combine(p.SolutionFolder, "gone", "saved.wav")
+        Click(Window.tidybar_Save)
+        Assert.Single(Messages)
         Run("CloseSolution")
     End Sub
 

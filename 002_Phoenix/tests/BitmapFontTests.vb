@@ -42,5 +42,12 @@ Public Class BitmapFontTests
         reopened.DocPath = Path.Combine(dir, "again.fnt")
         Assert.True(reopened.Save())
         Assert.Equal(saved, File.ReadAllBytes(reopened.DocPath))
+
+        ' A font that can't be written says so.
+        Window.Activate()
+        Messages.Clear()
+        reopened.DocPath = Path.Combine(dir, "gone", "again.fnt")
+        Assert.False(reopened.Save())
+        Assert.Single(Messages)
     End Sub
 End Class
