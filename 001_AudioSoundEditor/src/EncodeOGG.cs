@@ -17,8 +17,8 @@ namespace AudioSoundEditor
 
         public EncodeOGG()
         {
-            m_nEncodeMode = enumOggEncodeModes.OGG_ENCODE_BITRATE;
-            // Quality only matters in a quality mode; the default mode is bitrate based.
+            // The default mode is quality based, as no bitrate is set until the caller sets one.
+            m_nEncodeMode = enumOggEncodeModes.OGG_ENCODE_QUALITY;
             m_fQuality = 3.0f;
             // Bitrate and ResampleFrequency start at -1 until a value is set.
             m_nBitrate = -1;

@@ -58,7 +58,7 @@ namespace AudioSoundEditor
     public enum enumMp2EncodeModes { MP2_ENCODE_CBR }
     public enum enumMp3EncodeModes { MP3_ENCODE_PRESETS }
     public enum enumMp3EncodePresets { MP3_PRESET_STANDARD }
-    public enum enumOggEncodeModes { OGG_ENCODE_BITRATE }
+    public enum enumOggEncodeModes { OGG_ENCODE_BITRATE, OGG_ENCODE_QUALITY }
     public enum enumAcmEncodeModes { ACM_ENCODE_USE_CODEC_INDEX, ACM_ENCODE_USE_WAV_FORMAT, ACM_ENCODE_USE_WAV_FORMAT_FROM_URL }
 
     public enum enumSoundGenWaveTypes { SOUNDGEN_WAVE_SINE, SOUNDGEN_WAVE_SQUARE, SOUNDGEN_WAVE_SAWTOOTH, SOUNDGEN_WAVE_TRIANGLE }
