@@ -58,16 +58,11 @@ Partial Public Class Main
         CloseSolution()
     End Sub
     ''' <summary>
-    ''' Having no active editor is ignored: a Nothing from GetActiveEditor makes the call throw
-    ''' into the Catch, which then shows nothing. A save that throws shows its error.
+    ''' As the tab's Save: having no active editor is ignored, and a save that throws shows its
+    ''' error.
     ''' </summary>
     Private Sub SaveToolStripMenuItem_Click(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles tidybar_Save.ItemClick
-        Dim ed As SubClass_MyBase = GetActiveEditor()
-        Try
-            ed.Save()
-        Catch ex As Exception
-            If ed IsNot Nothing Then MsgBox("Could not save " & ed.DocPath & ": " & ex.Message, MsgBoxStyle.Exclamation)
-        End Try
+        SaveFile(GetActiveEditor())
     End Sub
 #End Region
 
